@@ -923,7 +923,7 @@ Module Module1
         For i = 1 To Max
             fromDir = Dir_kekka(i)
             Term = fromDir.Split(":")
-            toDir = BkupTo & Term(1)
+            toDir = BkupTo & Mid(fromDir, Len(Reg_Dev))
 
             If Not System.IO.Directory.Exists(toDir) Then
                 System.IO.Directory.CreateDirectory(toDir)
@@ -933,7 +933,7 @@ Module Module1
             For Each Sour1 In System.IO.Directory.GetFiles(fromDir)
                 Buf = Sour1
                 Term = Buf.Split(":")
-                Buf1 = BkupTo & Term(1)
+                Buf1 = BkupTo & Mid(Buf, Len(Reg_Dev))
                 If Not System.IO.File.Exists(Buf1) Then
                     System.IO.File.Copy(Buf, Buf1, False)
                     バックアップ.ListBox1.Items.Add(Buf)
@@ -988,7 +988,7 @@ Module Module1
         For i = 1 To Max
             fromDir = Dir_kekka(i)
             Term = fromDir.Split(":")
-            toDir = BkupTo & Term(1)
+            toDir = BkupTo & Mid(fromDir, Len(Reg_Dev))
             If Not System.IO.Directory.Exists(toDir) Then
                 System.IO.Directory.CreateDirectory(toDir)
                 System.IO.File.SetAttributes(BkupTo, _
@@ -997,7 +997,7 @@ Module Module1
             For Each Sour1 In System.IO.Directory.GetFiles(fromDir)
                 Buf = Sour1
                 Term = Buf.Split(":")
-                Buf1 = BkupTo & Term(1)
+                Buf1 = BkupTo & Mid(Buf, Len(Reg_Dev))
                 If Not System.IO.File.Exists(Buf1) Then
                     System.IO.File.Copy(Buf, Buf1, False)
                 Else
@@ -1229,12 +1229,13 @@ Module Module1
 
         My_Title = Reg_Title(Reg_Current)
 
-        Dim fields() As String = Reg_Folder(Reg_Current).Split("\")
+        ' The device is all before the last "\" or "/": "D:\" on Windows, "/" or a folder here.
+        Dim fields() As String = System.Text.RegularExpressions.Regex.Split(Reg_Folder(Reg_Current), "(?<=[\\/])(?=[^\\/]*$)")
         Try
-            Reg_Dev = fields(0) & "\"
+            Reg_Dev = fields(0)
             DbDir = fields(1) & "\"
-            fields = Reg_BkUpFolder(Reg_Current).Split("\")
-            BackUp_Dev = fields(0) & "\"
+            fields = System.Text.RegularExpressions.Regex.Split(Reg_BkUpFolder(Reg_Current), "(?<=[\\/])(?=[^\\/]*$)")
+            BackUp_Dev = fields(0)
             BkUpDbDir = fields(1) & "\"
             FolMdb = Reg_Folder(Reg_Current) & "\KakeiboDb\kakeibo1.k2k"
             Fol = Reg_Folder(Reg_Current) & "\haikei"
