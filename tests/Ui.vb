@@ -1,0 +1,115 @@
+' Test helper: runs every test on one UI thread (the program's default instances live per thread),
+' answers the program's message boxes, and gives each test a freshly set-up user and data folder.
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Ui
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private ReadOnly Answers As New Queue(Of Object)
+    ''' <summary>The texts of the message boxes shown since the last FreshData.</summary>
+    Friend ReadOnly Shown As New List(Of String)
+    Private Closer As Windows.Forms.Timer
+
+    ''' <summary>The program's default form instances (My.Forms) on the UI thread.</summary>
+    Friend ReadOnly Property Forms As WindowsApplication1.My.MyProject.MyForms
+        Get
+            Return WindowsApplication1.My.MyProject.Forms
+        End Get
+    End Property
+
+    Sub New()
+        Dim t As New Thread(Sub()
+                                For Each a As Action In Work.GetConsumingEnumerable()
+                                    a()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+    End Sub
+
+    ''' <summary>Runs body on the UI thread and rethrows what it threw.</summary>
+    Sub Run(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             If Closer Is Nothing Then
+                                 Closer = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                                 AddHandler Closer.Tick, AddressOf CloseDialogs
+                             End If
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            If Not done.Wait(120000) Then Throw New TimeoutException("UI thread hangs")
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>The next message boxes get these answers (MsgBoxResult), input boxes these texts
+    ''' (String), in order; a box with no answer queued gets OK.</summary>
+    Sub Answer(ByVal ParamArray given() As Object)
+        For Each a As Object In given
+            Answers.Enqueue(a)
+        Next
+    End Sub
+
+    ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
+    Sub Pump(Optional ByVal times As Integer = 20)
+        For n As Integer = 1 To times
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Next
+    End Sub
+
+    Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal Then Continue For
+            Dim a As Object = If(Answers.Count > 0, Answers.Dequeue(), MsgBoxResult.Ok)
+            If f.GetType().Name = "MessageBoxForm" Then
+                Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = CType(a, DialogResult)
+            Else
+                For Each c As Control In f.Controls
+                    If TypeOf c Is TextBox Then c.Text = CStr(a)
+                Next
+                f.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Closes every screen and sets up a new user's data and backup folders under a new
+    ''' temporary device through the program's first use (ディレクトリ設定), which leaves 開始 open.
+    ''' Returns the device.</summary>
+    Function FreshData() As String
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Shown.Clear()
+        Answers.Clear()
+        Dim dev As String = Path.Combine(Path.GetTempPath(), "k2k" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
+        Directory.CreateDirectory(dev)
+        Reg_Cnt = 0
+        Reg_Dev = ""
+        BackUp_Dev = ""
+        VUP_Rinji_shori()
+        Reg_Folder(1) = ""
+        Reg_BkUpFolder(1) = ""
+        Cur_Day = ""
+        Bkup_Sw = "U"
+        Dim d As ディレクトリ設定 = Forms.ディレクトリ設定
+        d.Show()
+        d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
+        d.ComboBox2.Items.Add(dev) : d.ComboBox2.SelectedItem = dev
+        Answer(MsgBoxResult.Yes)
+        d.Button1.PerformClick()
+        Pump()
+        Return dev
+    End Function
+End Module
