@@ -90,6 +90,7 @@ Public Class 記帳
             End If
             DGV0T.Rows.Add(Syuturyoku, CStr(MdbReader("romaji")), CStr(MdbReader("kana")), CStr(MdbReader("himoku")))
         Loop
+        DataGrid0.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid0.SetDataBinding(DGV0D, "tbl0")
         TextBox4.Text = i
         MdbReader.Close()
@@ -128,7 +129,9 @@ Public Class 記帳
             ' Any answer except Cancel saves. The day's table is cleared either way, so Cancel
             ' discards the unsaved rows.
             If MsgBox("日付が変わりましたが、前の日付で記帳したデータがあります　更新しますか?", MsgBoxStyle.OkCancel) <> MsgBoxResult.Cancel Then
+                stemp = Cur_Day : Cur_Day = Trim(Ent_Kichobi.Text)   '前の日付で保管
                 Kicho_Shori()
+                Cur_Day = stemp
             End If
             DGV1T.Clear()
             DGV1D.Clear()
@@ -514,6 +517,7 @@ Public Class 記帳
         ' before discarding them.
         SwKicho = True
         Cur_Day = Trim(Ent_Kichobi.Text)
+        DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid1.SetDataBinding(DGV1D, "tbl1")
 
         MdbReader.Close()
@@ -557,10 +561,9 @@ Public Class 記帳
 
         ' Unchecking at once lets the radio button act as a push button that can be clicked again.
         RadioButton3.Checked = False
-        ' Subtracting 2 from the visible row count gives the index of the last entry, assuming one
-        ' non-entry row is shown as at the all-entries removal below. A negative index means there
-        ' is nothing to remove.
-        i = DataGrid1.VisibleRowCount - 2   '4.4.8
+        ' The last row of the day's table is the last entry. A negative index means there is
+        ' nothing to remove.
+        i = DGV1T.Rows.Count - 1   '4.4.8
 
         If i < 0 Then
             Exit Sub
@@ -578,7 +581,7 @@ Public Class 記帳
             Exit Sub
         End If
         ' 2.3.4
-        j = DataGrid1.VisibleRowCount - 1  '集計行を除くため1行削除
+        j = DGV1T.Rows.Count - 1
         ' Delete removes a newly added row outright and shifts the later indices, so the loop runs
         ' from the last index down to 0.
         For i = j To 0 Step -1

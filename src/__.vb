@@ -7,7 +7,7 @@ Public Class 日誌
     Dim wq() As String
     Dim StaYm As String
     ' 日誌
-    Dim DtAri() As Date
+    Dim DtAri() As Date = {}
     Private Sub 日誌_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Load sets Sw_Act, so the first Activated does nothing. Only Seni_Check clears it again.
         If Sw_Act Then Exit Sub
@@ -127,7 +127,7 @@ Public Class 日誌
         j = 0
         Do While MdbReader.Read()
             w1 = MdbReader("day")
-            ReDim Preserve DtAri(j + 1)
+            ReDim Preserve DtAri(j)
             DtAri(j) = w1
             j += 1
         Loop

@@ -154,6 +154,7 @@ Public Class 中間集計
             w4 = w4.Replace(",", "")
             Kin0 = Kin0 + Val(w4)
         Next
+        Me.DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         Me.DataGrid1.SetDataBinding(DGV801D, "tbl8")
 
     End Sub

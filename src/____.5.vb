@@ -246,6 +246,7 @@ Public Class 費目変換
             DGV501T.Rows.Add(wstr1, wstr2, wstr3, wstr4)
         Loop
         ' Rebinding after the rows are added shows the refilled table.
+        DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid1.SetDataBinding(DGV501D, "tbl501")
         MdbReader.Close()                   '  ReaderをCloseする。
         MdbCmd.Dispose()
@@ -481,6 +482,7 @@ Public Class 費目変換
             w4 = FDai(i)
             DGVb01T.Rows.Add(w1, w2, w3, w4)
         Next
+        DataGridb.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGridb.SetDataBinding(DGVb01D, "tblb01")
 
     End Sub
@@ -491,6 +493,7 @@ Public Class 費目変換
         If THin <> "" Then
             DGVa01T.Rows.Add(THin, TSho, TChu, TDai)
         End If
+        DataGrida.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrida.SetDataBinding(DGVa01D, "tbla01")
 
     End Sub

@@ -283,10 +283,10 @@ Public Class 削除明細一括
         SwHyoji = 0 : TextBox1.Enabled = True : Call Ichiran()
     End Sub
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
-        SwHyoji = 1 : TextBox1.Enabled = False : Call Ichiran()
+        SwHyoji = 1 : TextBox1.Enabled = False : Call Meisai_Ichiran()
     End Sub
     Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
-        SwHyoji = 1 : TextBox1.Enabled = False : Call Ichiran()
+        SwHyoji = 1 : TextBox1.Enabled = False : Call Hinmoku_Ichiran()
     End Sub
     Private Sub Label4_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         SwHyoji = SwHyoji + 1

@@ -17,7 +17,7 @@ Public Class 添付ファイル
         Dim DataF As String, ans%
 
         b = TextBox2.Text
-        wq = b.Split("\")
+        wq = b.Split("\"c, "/"c)
         b = wq(UBound(wq) )
         SHiryoNm = b           ' 資料名取出し
 
@@ -104,7 +104,7 @@ Public Class 添付ファイル
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         a = TextBox2.Text
         FullPath = a
-        wq = a.Split("\")
+        wq = a.Split("\"c, "/"c)
         SHiryoNm = wq(UBound(wq))           ' 資料名取出し
 
         Call Shiryo_Insert()
@@ -139,7 +139,9 @@ Public Class 添付ファイル
         日誌.ComboBox1.Items.Add(ww)
         Itenp += 1
         ReDim Preserve TenpFullPath(Itenp)
-        TenpFullPath(Itenp) = ww
+        TenpFullPath(Itenp) = FullPath
+        ReDim Preserve TenpShiryoNm(Itenp)
+        TenpShiryoNm(Itenp) = SHiryoNm
 
     End Sub
 
