@@ -137,6 +137,7 @@ Public Class 添付ファイル
         ww = "めも「" + TextBox1.Text + "」　ファイル名「" + SHiryoNm + "」"
 
         日誌.ComboBox1.Items.Add(ww)
+        日誌.Label1.Visible = True : 日誌.ComboBox1.Visible = True : 日誌.Button1.Visible = True : 日誌.Button2.Visible = True
         Itenp += 1
         ReDim Preserve TenpFullPath(Itenp)
         TenpFullPath(Itenp) = FullPath
