@@ -1238,7 +1238,7 @@ Module Module1
             BackUp_Dev = fields(0)
             BkUpDbDir = fields(1) & "\"
             FolMdb = Reg_Folder(Reg_Current) & "\KakeiboDb\kakeibo1.k2k"
-            Fol = Reg_Folder(Reg_Current) & "\haikei"
+            Fol = System.IO.Path.Combine(Reg_Folder(Reg_Current), "haikei")
 
         Catch ex As Exception
             MsgBox(Reg_Folder(Reg_Current) & " フォルダ設定ができていません===" & Bkup_Sw)

@@ -317,8 +317,9 @@ Finish:
                 If System.IO.Directory.Exists(tdir) = False Then
                     System.IO.Directory.CreateDirectory(tdir)
                 End If
-                ' GetFiles throws if this source subfolder does not exist.
+                ' A source subfolder that was never made (Shiryo before any attachment) is made empty.
                 srcdir = FromDir + SubDir(j - 1)
+                System.IO.Directory.CreateDirectory(srcdir)
                 For Each fromfil In System.IO.Directory.GetFiles(srcdir)
                     ' The file name is the part after the last backslash.
                     Dim ary() As String = fromfil.Split("\"c)

@@ -60,6 +60,11 @@ Friend Module Ui
         Next
     End Sub
 
+    ''' <summary>Calls a form's private event handler, e.g. Handler(f, "ListBox1_MouseUp", args).</summary>
+    Sub Handler(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing, Optional ByVal sender As Object = Nothing)
+        target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {If(sender, target), If(e, EventArgs.Empty)})
+    End Sub
+
     ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
     Sub Pump(Optional ByVal times As Integer = 20)
         For n As Integer = 1 To times
