@@ -22,6 +22,8 @@ Public Class LoginTests
         Ui.Run(Sub()
                    Dim dev As String = Ui.FreshData()
                    Ui.Forms.開始.Dispose()
+                   Ui.Forms.LoginForm1.Dispose()
+                   Sw_FirstUse = False ' as at a new start
                    Reg_Cnt = 2
                    ReDim Preserve Reg_Name(2), Reg_Alias(2), Reg_Pswd(2), Reg_Folder(2), Reg_BkUpFolder(2), Reg_PswdGen(2), Reg_Title(2), Reg_Opt(2)
                    Reg_Name(2) = "taro" : Reg_Alias(2) = "太郎" : Reg_Title(2) = "太郎の家計簿"

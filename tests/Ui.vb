@@ -89,30 +89,27 @@ Friend Module Ui
         Next
     End Sub
 
-    ''' <summary>Closes every screen and sets up a new user's data and backup folders under a new
-    ''' temporary device through the program's first use (ディレクトリ設定), which leaves 開始 open.
-    ''' Returns the device.</summary>
+    ''' <summary>Closes every screen, erases the settings and does the program's first use
+    ''' (LoginForm1, then ディレクトリ設定) on a new temporary device for data and backups, which
+    ''' leaves 開始 open. Returns the device.</summary>
     Function FreshData() As String
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
         Shown.Clear()
         Answers.Clear()
+        Try
+            DeleteSetting(Reg_Appl)
+        Catch ex As ArgumentException
+        End Try
         Dim dev As String = Path.Combine(Path.GetTempPath(), "k2k" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
         Directory.CreateDirectory(dev)
-        Reg_Cnt = 0
-        Reg_Dev = ""
-        BackUp_Dev = ""
-        VUP_Rinji_shori()
-        Reg_Folder(1) = ""
-        Reg_BkUpFolder(1) = ""
-        Cur_Day = ""
-        Bkup_Sw = "U"
+        Reg_Dev = "" : BackUp_Dev = "" : DbDir = "K2Kakeibo" : BkUpDbDir = "K2Kakeibo_BackUP" : Cur_Day = ""
+        Forms.LoginForm1.Show()
         Dim d As ディレクトリ設定 = Forms.ディレクトリ設定
-        d.Show()
         d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
         d.ComboBox2.Items.Add(dev) : d.ComboBox2.SelectedItem = dev
-        Answer(MsgBoxResult.Yes)
+        ' Its questions (same device for both, copy an earlier folder) get OK: go on, start empty.
         d.Button1.PerformClick()
         Pump()
         Return dev
