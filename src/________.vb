@@ -321,8 +321,8 @@ Finish:
                 srcdir = FromDir + SubDir(j - 1)
                 System.IO.Directory.CreateDirectory(srcdir)
                 For Each fromfil In System.IO.Directory.GetFiles(srcdir)
-                    ' The file name is the part after the last backslash.
-                    Dim ary() As String = fromfil.Split("\"c)
+                    ' The file name is the part after the last "\" (or "/", which Mono's paths also hold).
+                    Dim ary() As String = fromfil.Split("\"c, "/"c)
                     tofr = ToDir + SubDir(j - 1) + "\" + ary(UBound(ary, 1))
                     If SwMove Then
                         File.Move(fromfil, tofr)

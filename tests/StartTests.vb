@@ -95,7 +95,7 @@ Public Class StartScreenTests
                    Dim dev As String = old & "new/"
                    Directory.CreateDirectory(dev)
                    d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
-                   d.ComboBox2.SelectedItem = old
+                   d.ComboBox2.Items.Add(old) : d.ComboBox2.SelectedItem = old
                    Ui.Answer(MsgBoxResult.Yes)
                    d.Button1.PerformClick()
                    Assert.True(File.Exists(dev & "K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))

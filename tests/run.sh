@@ -11,4 +11,6 @@ set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'openbox >/dev/null 2>&1 & sleep 1; mono "$0" WindowsApplication1.Tests.dll -parallel none' "$runner" | tee "$HOME/out.txt"
 rc=${PIPESTATUS[0]}
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' "$HOME/out.txt" | while read t e f; do echo "$((t - e - f)) passed, $((e + f)) failed"; done
+# A program's End (Environment.Exit) stops the runner with no summary: that is a failure too.
+grep -q "TEST EXECUTION SUMMARY" "$HOME/out.txt" || { echo "the test run stopped before its end"; exit 1; }
 exit $rc
