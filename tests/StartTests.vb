@@ -104,6 +104,20 @@ Public Class StartScreenTests
                End Sub)
     End Sub
 
+    ' A data folder that is not there sends the user to the notice 初期設定依頼.
+    <Fact>
+    Sub MissingDataFolderShowsTheNotice()
+        Ui.Run(Sub()
+                   Ui.FreshData()
+                   MdbCon.Close() : SwMdbCon = False : Sw_Check_Dir = False
+                   Reg_Dev = Reg_Dev & "gone/"
+                   Open_Mdb()
+                   Assert.False(SwMdbCon)
+                   Assert.True(Ui.Forms.初期設定依頼.Visible)
+                   Assert.Contains("装置　" & Reg_Dev & " に　K2Kakeibo\ フォルダをコピーするか、", Ui.Forms.初期設定依頼.ListBox1.Items.Cast(Of String))
+               End Sub)
+    End Sub
+
     ' 初期設定: every setting is erased.
     <Fact>
     Sub ResetSettings()
