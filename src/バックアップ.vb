@@ -3,13 +3,13 @@ Public Class バックアップ
     Private Sub バックアップ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The backup runs as soon as the form is shown, into a new folder named by the date and
         ' time under the backup folder.
-        BkUpSubDbDir = Format(Now, "yyyyMMdd_HHmmss")
+        BkUpSubDbDir = Format(Now, "yyyyMMdd-HHmmss")
         BkupFrom = Reg_Dev & DbDir
         BkupTo = BackUp_Dev & BkUpDbDir & "\" & BkUpSubDbDir
         ' Close_Mdb is empty, so the connection is closed here; Copy_Shori reopens it.
         MdbCon.Close() : SwMdbCon = False
         Copy_Shori()
-        Label1.Text = BkupTo & " に " & Bkup_count & " 個のファイルをバックアップしました"
+        Label1.Text = BkUpSubDbDir & " に " & Bkup_count & " 個のファイルをバックアップしました"
         Sw_TogouShori_Bkup = True
     End Sub
 
