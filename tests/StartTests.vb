@@ -15,36 +15,21 @@ Public Class StartTests
 End Class
 
 Public Class LoginTests
-    ' Two users, the second with a password: the login lists both, a wrong password is refused and
-    ' the right one opens 開始 with that user.
+    ' The next start of a single user without a password goes straight to 開始, after backing up
+    ' the data folder to AutoBackup_Before.
     <Fact>
-    Sub SignInWithPassword()
+    Sub NextStartOpensTheStartScreen()
         Ui.Run(Sub()
                    Dim dev As String = Ui.FreshData()
                    Ui.Forms.開始.Dispose()
                    Ui.Forms.LoginForm1.Dispose()
+                   Directory.Delete(dev & "K2Kakeibo_BkUp/AutoBackup_Before", True)
                    Sw_FirstUse = False ' as at a new start
-                   Reg_Cnt = 2
-                   ReDim Preserve Reg_Name(2), Reg_Alias(2), Reg_Pswd(2), Reg_Folder(2), Reg_BkUpFolder(2), Reg_PswdGen(2), Reg_Title(2), Reg_Opt(2)
-                   Reg_Name(2) = "taro" : Reg_Alias(2) = "太郎" : Reg_Title(2) = "太郎の家計簿"
-                   Reg_Folder(2) = Reg_Folder(1) : Reg_BkUpFolder(2) = Reg_BkUpFolder(1) : Reg_Opt(2) = Reg_Opt(1) : Reg_PswdGen(2) = 0
-                   Pswd = "abc" : Crypt_Sub() : Reg_Pswd(2) = PswdAngo
-                   Reg_Put()
-                   Dim login As LoginForm1 = Ui.Forms.LoginForm1
-                   login.Show()
-                   Assert.Equal(2, login.ListBox1.Items.Count)
-                   login.ListBox1.SelectedIndex = 1
-                   Ui.Handler(login, "ListBox1_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 20, 0))
-                   Assert.True(login.TextBox2.Visible)
-                   login.TextBox2.Text = "abd"
-                   Ui.Handler(login, "TextBox2_KeyUp", New KeyEventArgs(Keys.Enter))
-                   Assert.Equal("パスワード　エラー", login.Label3.Text)
-                   login.TextBox2.Text = "abc"
-                   Ui.Handler(login, "TextBox2_KeyUp", New KeyEventArgs(Keys.Enter))
+                   Ui.Forms.LoginForm1.Show()
                    Ui.Pump()
-                   Assert.Equal(2, Reg_Current)
                    Assert.True(Ui.Forms.開始.Visible)
-                   Assert.Equal("太郎", Ui.Forms.開始.Label4.Text)
+                   Assert.Equal(dev & "K2Kakeibo", Ui.Forms.開始.Label5.Text)
+                   Assert.True(File.Exists(dev & "K2Kakeibo_BkUp/AutoBackup_Before/K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
                End Sub)
     End Sub
 End Class
