@@ -11,12 +11,12 @@ Public Class カレンダー
     End Sub
 
     Private Sub MonthCalendar1_DateSelected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateSelected
-        Dim Day As String = e.Start.ToString("yyyy\/MM\/dd")
+        Dim Picked As String = e.Start.ToString("yyyy\/MM\/dd")
         If SwYosan = "Yosan" Then
-            予算実績対比.kitenbi.Text = Day
+            予算実績対比.kitenbi.Text = Picked
             SwYosan = ""
         Else
-            Cur_Day = Day
+            Cur_Day = Picked
         End If
         Dispose()
     End Sub
