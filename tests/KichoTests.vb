@@ -13,10 +13,6 @@ Public Class KichoTests
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(b, 1, r.X + 3, r.Y + 3, 0)})
     End Sub
 
-    Shared Sub Fire(ByVal f As Form, ByVal handler As String, ByVal sender As Object)
-        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {sender, EventArgs.Empty})
-    End Sub
-
     Shared Sub Sql(ByVal s As String, ByVal ParamArray v() As Object)
         Open_Mdb()
         MdbCmd = MdbCon.CreateCommand() : MdbCmd.CommandText = s
@@ -104,7 +100,7 @@ Public Class KichoTests
                    For n As Integer = 0 To 4
                        Assert.Equal(Sw_KichoPro(n), k.Title.Text)
                        Entry(k, "x" & n, CStr(n + 1))
-                       Fire(k, "Title_Click", k.Title)
+                       Ui.Handler(k, "Title_Click", , k.Title)
                    Next
                    k.MenuItem12.PerformClick()
                    Assert.Equal("繰入の記帳", k.Title.Text)
@@ -148,15 +144,19 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J24_DayPickedElsewhereSavesTheEntriesUnderTheirOwnDay()
+    Sub J24_DayFromTheCalendarSavesTheEntriesUnderTheirOwnDay()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a")
                    Dim today As String = Cur_Day
                    Sql("insert into Kiroku values(?,?,?,?,?,?,?,?,?)", "2024/05/05", "A品", "A品", 7, "主食", "食費", "生活費", "", "現金支出の記帳")
                    Entry(k, "a", "10")
-                   Cur_Day = "2024/05/05"          ' as カレンダー hands the day back
+                   k.MenuItem5.PerformClick()
+                   Dim c As カレンダー = Ui.Forms.カレンダー
+                   Ui.Pump()
                    Ui.Answer(MsgBoxResult.Ok)
-                   Fire(k, "記帳_Activated", k)
+                   Ui.Handler(c, "MonthCalendar1_DateSelected", New DateRangeEventArgs(#5/5/2024#, #5/5/2024#), c.MonthCalendar1)
+                   Ui.Pump()
+                   Assert.Contains("日付が変わりましたが、前の日付で記帳したデータがあります　更新しますか?", Ui.Shown)
                    Assert.Equal("2024/05/05", k.Ent_Kichobi.Text)
                    Assert.Equal("A品:7", Grid())
                    Assert.Equal("2024/05/05:7 | " & today & ":10", Rows("select day||':'||gaku r from Kiroku order by day"))
