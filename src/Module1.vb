@@ -404,6 +404,8 @@ Module Module1
         End If
 
         記帳.DataGrid1.SetDataBinding(DGV1D, "tbl1")
+        ' Mono's grid shows rows added to a table it is bound to only after a refresh.
+        CType(記帳.BindingContext(DGV1D, "tbl1"), CurrencyManager).Refresh()
 
         Close_Mdb()
 

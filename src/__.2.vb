@@ -515,6 +515,8 @@ Public Class 記帳
         SwKicho = True
         Cur_Day = Trim(Ent_Kichobi.Text)
         DataGrid1.SetDataBinding(DGV1D, "tbl1")
+        ' Mono's grid shows rows added to a table it is bound to only after a refresh.
+        CType(BindingContext(DGV1D, "tbl1"), CurrencyManager).Refresh()
 
         MdbReader.Close()
         TextBox1.Clear()

@@ -96,6 +96,11 @@ Friend Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        ' Hidden default instances are not open forms; each is disposed, to be made anew as at a start.
+        For Each p As Reflection.PropertyInfo In GetType(WindowsApplication1.My.MyProject.MyForms).GetProperties()
+            p.SetValue(Forms, Nothing)
+        Next
+        DGV1D = Nothing
         Shown.Clear()
         Answers.Clear()
         Try
