@@ -101,8 +101,8 @@ Public Class 入力費目紐付
             W4 = MdbReader("himokuDai")
             DGV501T.Rows.Add(W1, W2, W3, W4, W5)
         Loop
-        DataGrid2.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid2.SetDataBinding(DGV501D, "tbl501")
+        CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
         MdbReader.Close()
         MdbCmd.Dispose()
     End Sub

@@ -90,8 +90,8 @@ Public Class 記帳
             End If
             DGV0T.Rows.Add(Syuturyoku, CStr(MdbReader("romaji")), CStr(MdbReader("kana")), CStr(MdbReader("himoku")))
         Loop
-        DataGrid0.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid0.SetDataBinding(DGV0D, "tbl0")
+        CType(BindingContext(DGV0D, "tbl0"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
         TextBox4.Text = i
         MdbReader.Close()
         MdbCmd.Dispose()
@@ -517,7 +517,6 @@ Public Class 記帳
         ' before discarding them.
         SwKicho = True
         Cur_Day = Trim(Ent_Kichobi.Text)
-        DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid1.SetDataBinding(DGV1D, "tbl1")
         ' Mono's grid shows rows added to a table it is bound to only after a refresh.
         CType(BindingContext(DGV1D, "tbl1"), CurrencyManager).Refresh()

@@ -154,8 +154,8 @@ Public Class 中間集計
             w4 = w4.Replace(",", "")
             Kin0 = Kin0 + Val(w4)
         Next
-        Me.DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         Me.DataGrid1.SetDataBinding(DGV801D, "tbl8")
+        CType(BindingContext(DGV801D, "tbl8"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
 
     End Sub
 

@@ -246,8 +246,8 @@ Public Class 費目変換
             DGV501T.Rows.Add(wstr1, wstr2, wstr3, wstr4)
         Loop
         ' Rebinding after the rows are added shows the refilled table.
-        DataGrid1.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrid1.SetDataBinding(DGV501D, "tbl501")
+        CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
         MdbReader.Close()                   '  ReaderをCloseする。
         MdbCmd.Dispose()
 
@@ -482,8 +482,8 @@ Public Class 費目変換
             w4 = FDai(i)
             DGVb01T.Rows.Add(w1, w2, w3, w4)
         Next
-        DataGridb.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGridb.SetDataBinding(DGVb01D, "tblb01")
+        CType(BindingContext(DGVb01D, "tblb01"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
 
     End Sub
 
@@ -493,8 +493,8 @@ Public Class 費目変換
         If THin <> "" Then
             DGVa01T.Rows.Add(THin, TSho, TChu, TDai)
         End If
-        DataGrida.DataSource = Nothing   ' Mono shows a first row added to a bound table only after a new binding
         DataGrida.SetDataBinding(DGVa01D, "tbla01")
+        CType(BindingContext(DGVa01D, "tbla01"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
 
     End Sub
     Private Sub DataGrida_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGrida.MouseUp

@@ -65,6 +65,8 @@ Public Class KichoTests
                    Assert.Equal(Cur_Day, k.Ent_Kichobi.Text)
                    Assert.Equal("現金支出の記帳", k.Title.Text)
                    Assert.Equal(3, k.DataGrid0.VisibleRowCount)
+                   k.TextBox1.Text = "zz" : Key(k.TextBox1, Keys.Z)
+                   Assert.Equal(1, k.DataGrid0.VisibleRowCount)   ' only ついか
                    Entry(k, "kome", "100+20*3")
                    Assert.Equal("KOME品:160", Grid())
                    Assert.Equal("演算「１００＋２０＊３」", DGV1T.Rows(0)(6))
@@ -280,6 +282,8 @@ Public Class KichoTests
                        Click(h.DataGridb, -1, MouseButtons.Left)  ' ... is merged
                        Click(h.DataGrid1, 1, MouseButtons.Left)   ' ミネラル ...
                        Click(h.DataGrida, -1, MouseButtons.Left)  ' ... into this
+                       Ui.Answer(MsgBoxResult.Yes)                ' another target replaces it
+                       Click(h.DataGrida, -1, MouseButtons.Left)
                        Assert.Equal({1, 1}, {h.DataGridb.VisibleRowCount, h.DataGrida.VisibleRowCount})
                        h.Button1.PerformClick()
                    Finally
