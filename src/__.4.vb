@@ -269,10 +269,10 @@ Public Class 閲覧
                 wdate = Wq(0)
                 Hdr(1) = wdate
                 For i = 2 To YokoHyoji
-                    ' Each year column takes the year of the date 365 × (i - 1) days before the
+                    ' Each year column takes the year of the date (i - 1) years before the
                     ' start.
-                    j = (i - 1) * -365
-                    wdate = DateAdd(DateInterval.Day, j, WWD)
+                    j = (i - 1) * -1
+                    wdate = DateAdd(DateInterval.Year, j, WWD)
                     Wq = wdate.Split("/")
                     wdate = Wq(0)
                     Hdr(i) = wdate
@@ -431,10 +431,10 @@ Public Class 閲覧
         ww = "##,###,##0"
         DGV101T.Rows.Add(New Object() {"収支合計", w0, w0, w0, w0, w0, w0, w0, w0, w0, w0, w0, w0, w0})
         Swchk = False
-        ' Runs for week, month and year views, and whenever exclusion is on. It adds cash spending
+        ' Runs whenever exclusion is on. It adds cash spending
         ' of the excluded items into row 7 and rebuilds rows 5 and 8. Rows 3 and 4 above were set
         ' before this, so they do not include it.
-        If Sw <> "d" Or Sw_TaishoGaiSel = True Then
+        If Sw_TaishoGaiSel = True Then
             Swchk = True
         End If
         If Swchk = True Then

@@ -340,7 +340,6 @@ Public Class グラフ
         HDT = New DataTable("Tbl201")
         HDT.Columns.Add("色", GetType(System.String))
         HDT.Columns.Add("品目", GetType(System.String))
-        BindingSource1.DataSource = HDT
 
         ' Legend row index equals the series index Ii. The colour loop relies on this when it
         ' styles row Jj = Ii. Row 0 gets a name but no colour swatch.
@@ -364,6 +363,7 @@ Public Class グラフ
         Else
             Grd1.Location = New Point(679, 60)
         End If
+        BindingSource1.DataSource = HDT
         Grd1.DataSource = BindingSource1
         Grd1.Columns.Item(0).Width = 30
         ' The item column takes the rest of the grid width: 157 - 30 = 127.

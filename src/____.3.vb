@@ -396,7 +396,7 @@ Public Class 予算設定
             MdbCmd.Parameters.Clear()
             MdbCmd.Parameters.AddWithValue("@day", YosanYm.Substring(0, 4))
             If Chu(ii) = "" And Shou(ii) = "" Then  '大項目
-                w = " and himokudai=?"
+                w = " and himokudai=? and himokuchu=''"
                 MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
             Else
                 If Shou(ii) = "" Then
@@ -423,7 +423,7 @@ Public Class 予算設定
             ' The % matches any rest, so both the yyyy/mm row and the yyyy/mm/00 row are read.
             MdbCmd.Parameters.AddWithValue("@day", YosanYm & "%")
             If Chu(ii) = "" And Shou(ii) = "" Then  '大項目
-                w = " and himokudai=?"
+                w = " and himokudai=? and himokuchu=''"
                 MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
             Else
                 If Shou(ii) = "" Then
@@ -444,11 +444,11 @@ Public Class 予算設定
                 w = CStr(MdbReader("gaku"))
                 Wq = w0.Split("/")
                 ' Two slashes mark the yyyy/mm/00 row, which fills the daily column; the yyyy/mm
-                ' row fills GakuMK.
+                ' row fills GakuM.
                 If UBound(Wq) = 2 Then
                     GakuD(ii) = w
                 Else
-                    GakuMK(ii) = w
+                    GakuM(ii) = w
                 End If
             End While
             MdbReader.Close()
@@ -488,6 +488,7 @@ Public Class 予算設定
         End If
         RekijitsuYM = setteiym.Text
         Rekijitsu_sub()
+        Kako12_Tsuki()
         Header_chng()
     End Sub
 
@@ -503,6 +504,7 @@ Public Class 予算設定
             If Wq(1).Length = 1 Then Wq(1) = "0" & Wq(1)
             setteiym.Text = Wq(0) & "/" & Wq(1) : RekijitsuYM = setteiym.Text
             Rekijitsu_sub()
+            Kako12_Tsuki()
             Header_chng()
         End If
     End Sub

@@ -113,6 +113,8 @@ Public Class 閲覧明細
         Hyoji_Shori()
 
         MeisaiGrid.SetDataBinding(DGVmeiD, "tblmei")
+        ' No new row: Mono's DataGrid would edit row 0 of an empty read-only list on focus and throw.
+        CType(CType(MeisaiGrid.BindingContext(DGVmeiD, "tblmei"), CurrencyManager).List, DataView).AllowNew = False
         MeisaiGrid.Refresh()
     End Sub
     Private Sub Hyoji_Shori()
