@@ -114,9 +114,9 @@ Public Class グラフ
                 Jj = 0
                 IG = Sum_IG
                 For i = 0 To IG
-                    ' Only the first five summary rows (0 to 4) are copied. IG is then reset to
-                    ' the number actually copied, minus one.
-                    If i <= 4 Then  'サマリーの５つまで
+                    ' Row 0 (unused) and the five summary rows 1 to 5, the totals and the balance
+                    ' 繰越, are copied. IG is then reset to the number actually copied, minus one.
+                    If i <= 5 Then  'サマリーの５つまで
                         For j = 1 To GrapDay
                             G_Ctr(Jj, j) = SumG_Ctr(i, j)
                             If MaxC < G_Ctr(Jj, j) Then
