@@ -404,6 +404,8 @@ Module Module1
         End If
 
         記帳.DataGrid1.SetDataBinding(DGV1D, "tbl1")
+        ' Mono's grid shows rows added to a table it is bound to only after a refresh.
+        CType(記帳.BindingContext(DGV1D, "tbl1"), CurrencyManager).Refresh()
 
         Close_Mdb()
 
@@ -1238,7 +1240,7 @@ Module Module1
             BackUp_Dev = fields(0)
             BkUpDbDir = fields(1) & "\"
             FolMdb = Reg_Folder(Reg_Current) & "\KakeiboDb\kakeibo1.k2k"
-            Fol = Reg_Folder(Reg_Current) & "\haikei"
+            Fol = System.IO.Path.Combine(Reg_Folder(Reg_Current), "haikei")
 
         Catch ex As Exception
             MsgBox(Reg_Folder(Reg_Current) & " フォルダ設定ができていません===" & Bkup_Sw)

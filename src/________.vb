@@ -317,11 +317,12 @@ Finish:
                 If System.IO.Directory.Exists(tdir) = False Then
                     System.IO.Directory.CreateDirectory(tdir)
                 End If
-                ' GetFiles throws if this source subfolder does not exist.
+                ' A source subfolder that was never made (Shiryo before any attachment) is made empty.
                 srcdir = FromDir + SubDir(j - 1)
+                System.IO.Directory.CreateDirectory(srcdir)
                 For Each fromfil In System.IO.Directory.GetFiles(srcdir)
-                    ' The file name is the part after the last backslash.
-                    Dim ary() As String = fromfil.Split("\"c)
+                    ' The file name is the part after the last "\" (or "/", which Mono's paths also hold).
+                    Dim ary() As String = fromfil.Split("\"c, "/"c)
                     tofr = ToDir + SubDir(j - 1) + "\" + ary(UBound(ary, 1))
                     If SwMove Then
                         File.Move(fromfil, tofr)
