@@ -9,9 +9,7 @@ Public Class EtsuranTests
     ' (5/08); transfers 電気代 5,000 (5/05), 6,200 (4/25); income 200,000 (5/02); 繰入 20,000 (5/04).
     Private Shared Sub Run(ByVal body As Action)
         Ui.Run(Sub()
-                   Reset()
                    Ui.FreshData()
-                   SaveSetting(Reg_Appl, Reg_Key, "TaishogaiHimoku", "None")
                    Sw = "d" : SwCtl = "chu" : Shimekiribi = 1 : Sw_TaishoGaiSel = False : Date_Back_Cnt = 0
                    Rec("Zandaka", "2024/05/01", "当日残高", 50000, "", "", "", "残高の記帳")
                    Rec("Kiroku", "2024/05/03", "野菜", 1200, "食料品", "食費", "生活費", Cash)
@@ -31,20 +29,8 @@ Public Class EtsuranTests
                                                 New String() {"FurikomiHimoku", "電気代", "電気", "光熱費", "住居費"}}
                        Sql("insert into " & c(0) & " values(?,?,?,?)", c(1), c(2), c(3), c(4))
                    Next
-                   Try
-                       body()
-                   Finally
-                       Reset()
-                   End Try
+                   body()
                End Sub)
-    End Sub
-
-    ' Disposes the program's default form instances, also hidden ones that FreshData cannot see.
-    Private Shared Sub Reset()
-        For Each f As Reflection.FieldInfo In Ui.Forms.GetType().GetFields()
-            Dim v As Form = TryCast(f.GetValue(Ui.Forms), Form)
-            If v IsNot Nothing Then v.Dispose() : f.SetValue(Ui.Forms, Nothing)
-        Next
     End Sub
 
     Private Shared Function Sql(ByVal text As String, ByVal ParamArray values() As Object) As String
