@@ -876,11 +876,7 @@ Module Module1
 
         Zan_Chokkinbi = jogen
 
-        ''強制残高記帳
-
-        MdbCmd = New OleDbCommand("delete from Zandaka where day=?", MdbCon)
-        MdbCmd.Parameters.AddWithValue("?", If(Zan_Keisanbi, ""))
-        nRecordsA = MdbCmd.ExecuteNonQuery()
+        ' The computed balance is not stored, so a balance recorded on that day is kept.
         Buf2 = "当日残高" : Buf3 = "当日残高"
         Buf4 = Zan_Chokkin : Buf5 = " " : Buf6 = " " : Buf7 = " " : Buf8 = "自動計算残高" : Buf9 = "残高の記帳"
 
