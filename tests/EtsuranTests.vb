@@ -136,6 +136,16 @@ Public Class EtsuranTests
             End Sub)
     End Sub
 
+    ' 閲覧 from a day whose recorded balance is older than the latest one keeps that balance.
+    <Fact>
+    Sub RecordedBalanceIsKept()
+        Run(Sub()
+                Rec("Zandaka", "2024/05/08", "当日残高", 40000, "", "", "", "残高の記帳")
+                Etsuran("2024/05/01")
+                Assert.Equal("2024/05/01|50000;", Sql("select day, gaku from Zandaka where day='2024/05/01'"))
+            End Sub)
+    End Sub
+
     <Fact>
     Sub J38_ClickOnAnAmountListsExactlyTheRecordsBehindIt()
         Run(Sub()
