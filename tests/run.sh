@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 dotnet build -nologo -v q WindowsApplication1.Tests.vbproj
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 cd bin/Debug/net48
-export HOME="$(mktemp -d)" LANG=ja_JP.UTF-8 MONO_IOMAP=all BROWSER="$PWD/../../../../stubs/browser"
+export HOME="$(mktemp -d)" LANG=ja_JP.UTF-8 MONO_IOMAP=all BROWSER="$PWD/../../../../stubs/browser" FONTCONFIG_FILE="$PWD/../../../../stubs/fonts.conf"
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'openbox >/dev/null 2>&1 & sleep 1; mono "$0" WindowsApplication1.Tests.dll -parallel none' "$runner" | tee "$HOME/out.txt"
 rc=${PIPESTATUS[0]}
