@@ -676,6 +676,7 @@ Public Class 閲覧
         End Try
         i = 0 : j = 0
         w1b = "" : w2b = "" : w3b = ""
+        w1h = ""   ' Out_shori compares with the previous group's names, which other steps and the display reuse
         Swchng = False
         BWwCtl = ""
         Try

@@ -146,6 +146,20 @@ Public Class EtsuranTests
             End Sub)
     End Sub
 
+    ' A single spending category keeps its names in 支払内訳, on the first showing and the next.
+    <Fact>
+    Sub SingleCategoryKeepsItsName()
+        Ui.Run(Sub()
+                   Ui.FreshData()
+                   Sw = "d" : SwCtl = "chu" : Sw_TaishoGaiSel = False
+                   Rec("Kiroku", "2024/05/03", "野菜", 1200, "食料品", "食費", "生活費", Cash)
+                   Dim f As 閲覧 = Etsuran("2024/05/03")
+                   Assert.Equal("1,200", Line(f.DataGrid1, "食費")(3))
+                   f.MenuItem14.PerformClick()
+                   Assert.Equal("1,200", Line(f.DataGrid1, "生活費")(3))
+               End Sub)
+    End Sub
+
     <Fact>
     Sub J38_ClickOnAnAmountListsExactlyTheRecordsBehindIt()
         Run(Sub()
