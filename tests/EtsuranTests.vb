@@ -76,7 +76,7 @@ Public Class EtsuranTests
     End Function
 
     Private Shared Sub Raise(ByVal c As Control, ByVal handler As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+        Ui.Raise(c, handler, e)
         Ui.Pump()
     End Sub
 

@@ -1,16 +1,15 @@
 ' 記帳 (bookkeeping), items and conversions, and 日誌 (diary): J18-J21, J23-J25, J28-J34, through the
 ' program's forms as a user drives them, checked in the grids, the globals and the database.
-Imports System.Reflection
 
 Public Class KichoTests
     ''' <summary>Raises a control's event as the user would (KeyUp, MouseUp on a grid row).</summary>
     Shared Sub Key(ByVal c As Control, ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
+        Ui.Raise(c, "OnKeyUp", New KeyEventArgs(k))
     End Sub
 
     Shared Sub Click(ByVal g As DataGrid, ByVal row As Integer, ByVal b As MouseButtons)
         Dim r As Rectangle = If(row < 0, New Rectangle(5, 5, 0, 0), g.GetCellBounds(row, 0))
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(b, 1, r.X + 3, r.Y + 3, 0)})
+        Ui.Raise(g, "OnMouseUp", New MouseEventArgs(b, 1, r.X + 3, r.Y + 3, 0))
     End Sub
 
     Shared Sub Sql(ByVal s As String, ByVal ParamArray v() As Object)
@@ -303,7 +302,7 @@ Public Class KichoTests
     End Function
 
     Shared Sub PickDay(ByVal n As 日誌, ByVal day As Date)
-        GetType(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(n.MonthCalendar1, {New DateRangeEventArgs(day, day)})
+        Ui.Raise(n.MonthCalendar1, "OnDateSelected", New DateRangeEventArgs(day, day))
     End Sub
 
     <Fact>

@@ -65,6 +65,11 @@ Friend Module Ui
         target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {If(sender, target), If(e, EventArgs.Empty)})
     End Sub
 
+    ''' <summary>Raises a control's event as the user would, through its On method, e.g. Raise(g, "OnMouseUp", args).</summary>
+    Sub Raise(ByVal c As Control, ByVal onName As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(onName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
     ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
     Sub Pump(Optional ByVal times As Integer = 20)
         For n As Integer = 1 To times
