@@ -57,6 +57,17 @@ Public Class LoginForm1
         End If
 
     End Sub
+    ''' <summary>
+    ''' 開始, shown from Load, gets no Activated on Mono: there the window manager activates a form
+    ''' after Show, and this form, shown after its Load, takes the activation. It is handed on to 開始
+    ''' once, so that 開始 skips this first activation and reloads on the next, as on Windows.
+    ''' </summary>
+    Private Sub LoginForm1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If SwNinsho And Not Enabled Then
+            SwNinsho = False
+            開始.Activate()
+        End If
+    End Sub
     Private Sub Cureent_User_Set_Shori_Call()
 
         If System.IO.Directory.Exists(Reg_Folder(Reg_Current)) = False Then

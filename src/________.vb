@@ -18,6 +18,8 @@ Public Class ディレクトリ設定
         Dim drvname As String
         For Each drvname In drvnamary
             If (Directory.Exists(drvname)) Then
+                ' A device ends in its separator, as Windows' "D:\" does; Mono lists mount points without it.
+                If Not drvname.EndsWith(Path.DirectorySeparatorChar) Then drvname &= Path.DirectorySeparatorChar
                 ComboBox1.Items.Add(drvname)
                 ComboBox2.Items.Add(drvname)
             End If
@@ -163,7 +165,7 @@ Finish:
         Dim tdir As String
         Try
             ' Folder creation errors are ignored; a folder that already exists is not an error.
-            System.IO.Directory.CreateDirectory(DbDir)
+            System.IO.Directory.CreateDirectory(Dirnm)
         Catch ex As Exception
         End Try
 

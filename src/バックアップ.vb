@@ -16,8 +16,8 @@ Public Class バックアップ
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' ディレクトリ設定 shows this form again by Bkup_Sw, and the new one backs up to the new device.
         Bkup_Sw = "B"
-        Dispose()
         ディレクトリ設定.Show()
+        Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

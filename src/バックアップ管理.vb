@@ -33,8 +33,8 @@ Public Class バックアップ管理
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Bkup_Sw = "S"
-        Dispose()
         ディレクトリ設定.Show()
+        Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

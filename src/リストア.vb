@@ -27,8 +27,8 @@ Public Class リストア
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Bkup_Sw = "R"
-        Dispose()
         ディレクトリ設定.Show()
+        Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

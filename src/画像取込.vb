@@ -17,8 +17,8 @@ Public Class 画像取込
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Bkup_Sw = "G"
-        Dispose()
         ディレクトリ設定.Show()
+        Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

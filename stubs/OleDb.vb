@@ -65,6 +65,8 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Private Function Sqlite() As SqliteCommand
+            ' As Jet: a command on a connection that is not open fails with InvalidOperationException.
+            If Con.Db Is Nothing Then Throw New InvalidOperationException("The command needs an open connection; the connection is closed.")
             Dim cmd As SqliteCommand = Con.Db.CreateCommand()
             cmd.CommandText = Regex.Replace(CommandText, "\bDISTINCTROW\b", "", RegexOptions.IgnoreCase)
             For Each v As Object In Parameters.Values

@@ -19,6 +19,27 @@ Public Class BackupTests
                End Sub)
     End Sub
 
+    ' 装置の変更 on バックアップ: after 設定 the screen comes back and backs up to the new device.
+    <Fact>
+    Sub DeviceChangeComesBackToBackup()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   Ui.Forms.開始.MenuItem3.PerformClick()
+                   Ui.Pump()
+                   Ui.Forms.バックアップ.Button1.PerformClick()
+                   Ui.Pump()
+                   Dim d As ディレクトリ設定 = Ui.Forms.ディレクトリ設定
+                   Dim bk As String = dev & "bk/"
+                   Directory.CreateDirectory(bk)
+                   d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
+                   d.ComboBox2.Items.Add(bk) : d.ComboBox2.SelectedItem = bk
+                   d.Button1.PerformClick()
+                   Ui.Pump()
+                   Assert.True(Ui.Forms.バックアップ.Visible)
+                   Assert.True(File.Exists(bk & "K2Kakeibo_BkUp/" & BkUpSubDbDir & "/K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
+               End Sub)
+    End Sub
+
     <Fact>
     Sub RestoreBringsBackTheDatabaseOfTheChosenBackup()
         Ui.Run(Sub()

@@ -14,6 +14,63 @@ Public Class StartTests
     End Sub
 End Class
 
+Public Class FirstUseTests
+    ' After 初期設定 (reset), the next first use on a device gets the template database: no folder
+    ' left beside the program is offered for copying (its default answer, Yes, copied an empty one).
+    <Fact>
+    Sub FirstUseAfterAResetStartsWithTheTemplateDatabase()
+        Ui.Run(Sub()
+                   If Directory.Exists("K2Kakeibo") Then Directory.Delete("K2Kakeibo", True) ' left by an older build
+                   Dim dev As String = Ui.FreshData()
+                   Ui.Answer(MsgBoxResult.Yes)
+                   Ui.Forms.開始.MenuItem25.PerformClick()
+                   Ui.Pump()
+                   Reg_Dev = "" : BackUp_Dev = "" : DbDir = "K2Kakeibo" : BkUpDbDir = "K2Kakeibo_BackUP" ' as at a new start
+                   Ui.Forms.LoginForm1.Show()
+                   Dim d As ディレクトリ設定 = Ui.Forms.ディレクトリ設定
+                   dev &= "next/"
+                   Directory.CreateDirectory(dev)
+                   d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
+                   d.ComboBox2.Items.Add(dev) : d.ComboBox2.SelectedItem = dev
+                   Ui.Answer(MsgBoxResult.Yes, MsgBoxResult.Yes)
+                   d.Button1.PerformClick()
+                   Ui.Pump()
+                   Assert.DoesNotContain(Ui.Shown, Function(m) m.StartsWith("今まで使っていたデータがあります"))
+                   Assert.True(File.Exists(dev & "K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
+                   Assert.True(Ui.Forms.開始.Visible)
+               End Sub)
+    End Sub
+
+    ' A device that Mono lists without a trailing "/" (a mount point) gets one, so the data folder
+    ' is made on it, not beside it. The mount point is made by a bind mount where the test may mount.
+    <Fact>
+    Sub DeviceWithoutTrailingSlashHoldsTheDataFolder()
+        Ui.Run(Sub()
+                   Dim old As String = Ui.FreshData()
+                   Dim mnt As String = old & "usb"
+                   Directory.CreateDirectory(mnt)
+                   Directory.CreateDirectory(old & "disk")
+                   Shell("mount --bind " & old & "disk " & mnt, AppWinStyle.Hide, True)
+                   Dim mounted As Boolean = File.ReadAllText("/proc/mounts").Contains(" " & mnt & " ")
+                   Try
+                       Ui.Forms.開始.MenuItem15.PerformClick()
+                       Dim d As ディレクトリ設定 = Ui.Forms.ディレクトリ設定
+                       Assert.All(d.ComboBox1.Items.Cast(Of String), Sub(i) Assert.EndsWith("/", i))
+                       If Not mounted Then Return
+                       d.ComboBox1.SelectedItem = mnt & "/"
+                       d.ComboBox2.Items.Add(old) : d.ComboBox2.SelectedItem = old
+                       Ui.Answer(MsgBoxResult.Yes)
+                       d.Button1.PerformClick()
+                       Assert.True(File.Exists(mnt & "/K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
+                       Assert.Equal(mnt & "/", Reg_Dev)
+                   Finally
+                       MdbCon.Close() : SwMdbCon = False
+                       If mounted Then Shell("umount " & mnt, AppWinStyle.Hide, True)
+                   End Try
+               End Sub)
+    End Sub
+End Class
+
 Public Class LoginTests
     ' The next start of a single user without a password goes straight to 開始, after backing up
     ' the data folder to AutoBackup_Before.
@@ -30,6 +87,48 @@ Public Class LoginTests
                    Assert.True(Ui.Forms.開始.Visible)
                    Assert.Equal(dev & "K2Kakeibo", Ui.Forms.開始.Label5.Text)
                    Assert.True(File.Exists(dev & "K2Kakeibo_BkUp/AutoBackup_Before/K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
+               End Sub)
+    End Sub
+
+    ' After a start through LoginForm1, the first return to 開始 reloads it, as later ones do: a
+    ' picture put in haikei meanwhile is shown.
+    <Fact>
+    Sub FirstReturnAfterAStartReloadsTheStartScreen()
+        Ui.Run(Sub()
+                   Ui.FreshData()
+                   Ui.Forms.開始.Dispose()
+                   Ui.Forms.LoginForm1.Dispose()
+                   Sw_FirstUse = False
+                   Ui.Forms.LoginForm1.Show()
+                   Ui.Pump()
+                   Using b As New Bitmap(40, 30)
+                       b.Save(Fol.Replace("\", "/") & "/No1.jpg", Imaging.ImageFormat.Jpeg)
+                   End Using
+                   Ui.Forms.開始.MenuItem13.PerformClick()
+                   Ui.Pump()
+                   Ui.Forms.画像取込.Button2.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal(1, Iss)
+               End Sub)
+    End Sub
+
+    ' A start with the data folder gone, answered "not connected": the notice 初期設定依頼 hands the
+    ' manual page to the opener and the program ends (My.Application's run returns).
+    <Fact>
+    Sub MissingDataFolderAtStartOpensTheManualAndEnds()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                       f.Dispose()
+                   Next
+                   MdbCon.Close() : SwMdbCon = False : Sw_Check_Dir = False : Sw_FirstUse = False
+                   Directory.Move(dev & "K2Kakeibo", dev & "moved")
+                   Dim opened As Func(Of String) = Ui.Browser()
+                   Ui.Answer(MsgBoxResult.No)
+                   WindowsApplication1.My.MyProject.Application.Run(New String() {})
+                   Ui.Pump()
+                   Assert.Contains("搭載を確認してやり直してください 一旦終了します", Ui.Shown)
+                   Assert.Equal(HelpUrl, opened())
                End Sub)
     End Sub
 End Class
@@ -146,17 +245,9 @@ Public Class StartScreenTests
     Sub HelpOpensTheManual()
         Ui.Run(Sub()
                    Ui.FreshData()
-                   Dim log As String = Path.GetTempFileName()
-                   Dim browser As String = log & ".sh"
-                   File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" > " & log & vbLf)
-                   Shell("chmod +x " & browser, AppWinStyle.Hide, True)
-                   Environment.SetEnvironmentVariable("BROWSER", browser)
+                   Dim opened As Func(Of String) = Ui.Browser()
                    Ui.Forms.開始.MenuItem21.PerformClick()
-                   For n As Integer = 1 To 100
-                       If File.ReadAllText(log) <> "" Then Exit For
-                       Threading.Thread.Sleep(50)
-                   Next
-                   Assert.Equal(HelpUrl, File.ReadAllText(log).Trim())
+                   Assert.Equal(HelpUrl, opened())
                End Sub)
     End Sub
 End Class

@@ -70,6 +70,22 @@ Friend Module Ui
         c.GetType().GetMethod(onName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
 
+    ''' <summary>Points $BROWSER at a script that writes down the address it is given; the function
+    ''' returned waits for that address and returns it.</summary>
+    Function Browser() As Func(Of String)
+        Dim log As String = Path.GetTempFileName()
+        File.WriteAllText(log & ".sh", "#!/bin/sh" & vbLf & "echo ""$1"" > " & log & vbLf)
+        Shell("chmod +x " & log & ".sh", AppWinStyle.Hide, True)
+        Environment.SetEnvironmentVariable("BROWSER", log & ".sh")
+        Return Function()
+                   For n As Integer = 1 To 100
+                       If File.ReadAllText(log) <> "" Then Exit For
+                       Thread.Sleep(50)
+                   Next
+                   Return File.ReadAllText(log).Trim()
+               End Function
+    End Function
+
     ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
     Sub Pump(Optional ByVal times As Integer = 20)
         For n As Integer = 1 To times
