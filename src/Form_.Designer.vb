@@ -141,7 +141,7 @@ Partial Class 入力費目紐付
         Me.Button3.ForeColor = System.Drawing.Color.Black
         Me.Button3.Location = New System.Drawing.Point(42, 505)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(75, 21)
+        Me.Button3.Size = New System.Drawing.Size(75, 23)
         Me.Button3.TabIndex = 10
         Me.Button3.Text = "登録"
         Me.Button3.UseVisualStyleBackColor = False
@@ -402,7 +402,7 @@ Partial Class 入力費目紐付
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 7.8!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button2.Location = New System.Drawing.Point(172, 505)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(68, 21)
+        Me.Button2.Size = New System.Drawing.Size(68, 23)
         Me.Button2.TabIndex = 110
         Me.Button2.Text = "戻る"
         Me.Button2.UseVisualStyleBackColor = True
@@ -412,7 +412,7 @@ Partial Class 入力費目紐付
         Me.Button4.Font = New System.Drawing.Font("MS UI Gothic", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button4.Location = New System.Drawing.Point(172, 179)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(106, 22)
+        Me.Button4.Size = New System.Drawing.Size(106, 23)
         Me.Button4.TabIndex = 111
         Me.Button4.Text = "ローマ字再設定"
         Me.Button4.UseVisualStyleBackColor = True

@@ -329,7 +329,7 @@ Partial Class 記帳
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button2.Location = New System.Drawing.Point(428, 56)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(39, 18)
+        Me.Button2.Size = New System.Drawing.Size(39, 20)
         Me.Button2.TabIndex = 95
         Me.Button2.Text = "電卓"
         Me.Button2.UseVisualStyleBackColor = False
@@ -432,7 +432,7 @@ Partial Class 記帳
         Me.Button4.Font = New System.Drawing.Font("MS UI Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button4.Location = New System.Drawing.Point(473, 55)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(59, 19)
+        Me.Button4.Size = New System.Drawing.Size(59, 20)
         Me.Button4.TabIndex = 106
         Me.Button4.Text = "中間集計"
         Me.Button4.UseVisualStyleBackColor = False

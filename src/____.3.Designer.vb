@@ -192,7 +192,7 @@ Partial Class 予算設定
         Me.Button1.Location = New System.Drawing.Point(979, 8)
         Me.Button1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(97, 24)
+        Me.Button1.Size = New System.Drawing.Size(97, 25)
         Me.Button1.TabIndex = 4
         Me.Button1.Text = "現状保管"
         Me.Button1.UseVisualStyleBackColor = True

@@ -47,7 +47,7 @@ Partial Class 添付ファイル
         '
         Me.Button1.Location = New System.Drawing.Point(26, 146)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(130, 19)
+        Me.Button1.Size = New System.Drawing.Size(130, 20)
         Me.Button1.TabIndex = 4
         Me.Button1.Text = "日誌フォルダにコピー"
         Me.Button1.UseVisualStyleBackColor = True
@@ -56,7 +56,7 @@ Partial Class 添付ファイル
         '
         Me.Button2.Location = New System.Drawing.Point(213, 146)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(140, 19)
+        Me.Button2.Size = New System.Drawing.Size(140, 20)
         Me.Button2.TabIndex = 5
         Me.Button2.Text = "今ある場所にリンク"
         Me.Button2.UseVisualStyleBackColor = True
@@ -65,7 +65,7 @@ Partial Class 添付ファイル
         '
         Me.Button3.Location = New System.Drawing.Point(383, 146)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(104, 19)
+        Me.Button3.Size = New System.Drawing.Size(104, 20)
         Me.Button3.TabIndex = 6
         Me.Button3.Text = "添付をやめて戻る"
         Me.Button3.UseVisualStyleBackColor = True
