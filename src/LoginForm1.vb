@@ -122,9 +122,11 @@ Public Class LoginForm1
     Private Sub Start_Main()
         Me.Visible = False
         Me.Enabled = False
+        ' The border goes first: under Mono a bordered form made smaller than its frame gets a negative
+        ' client height, and painting its background then fails (GDI+ GenericError).
+        Me.FormBorderStyle = FormBorderStyle.None
         Me.Width = 0
         Me.Height = 0
-        Me.FormBorderStyle = FormBorderStyle.None
         Me.Refresh()
 
         Call Map_kaishi_Start()

@@ -91,7 +91,8 @@ Public Class LoginTests
     End Sub
 
     ' After a start through LoginForm1, the first return to 開始 reloads it, as later ones do: a
-    ' picture put in haikei meanwhile is shown.
+    ' picture put in haikei meanwhile is shown. Each screen is made active as the user's click
+    ' would make it, since the window manager gives no focus to windows that no click asked for.
     <Fact>
     Sub FirstReturnAfterAStartReloadsTheStartScreen()
         Ui.Run(Sub()
@@ -100,14 +101,18 @@ Public Class LoginTests
                    Ui.Forms.LoginForm1.Dispose()
                    Sw_FirstUse = False
                    Ui.Forms.LoginForm1.Show()
+                   Ui.Forms.LoginForm1.Activate() ' as Application.Run does with its main form
+                   Ui.PumpUntil(Function() Form.ActiveForm Is Ui.Forms.開始)
                    Ui.Pump()
                    Using b As New Bitmap(40, 30)
                        b.Save(Fol.Replace("\", "/") & "/No1.jpg", Imaging.ImageFormat.Jpeg)
                    End Using
                    Ui.Forms.開始.MenuItem13.PerformClick()
-                   Ui.Pump()
+                   Ui.Forms.画像取込.Activate()
+                   Ui.PumpUntil(Function() Form.ActiveForm Is Ui.Forms.画像取込)
                    Ui.Forms.画像取込.Button2.PerformClick()
-                   Ui.Pump()
+                   Ui.Forms.開始.Activate()
+                   Ui.PumpUntil(Function() Iss = 1)
                    Assert.Equal(1, Iss)
                End Sub)
     End Sub

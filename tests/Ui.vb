@@ -86,6 +86,15 @@ Friend Module Ui
                End Function
     End Function
 
+    ''' <summary>Lets the forms handle what is queued until done() holds, for at most 5 seconds (the
+    ''' window manager's activations come in their own time).</summary>
+    Sub PumpUntil(ByVal done As Func(Of Boolean))
+        For n As Integer = 1 To 250
+            If done() Then Return
+            Pump(2)
+        Next
+    End Sub
+
     ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
     Sub Pump(Optional ByVal times As Integer = 20)
         For n As Integer = 1 To times
@@ -122,6 +131,9 @@ Friend Module Ui
             p.SetValue(Forms, Nothing)
         Next
         DGV1D = Nothing
+        ' A message box whose loop ended on a pending quit (after Application.Exit) stays on Mono's list of
+        ' modal dialogs, which then takes the activation of any disabled form, as at a start none would.
+        CType(GetType(Form).GetField("modal_dialogs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
         Shown.Clear()
         Answers.Clear()
         Try
