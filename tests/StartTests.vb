@@ -21,20 +21,11 @@ Public Class FirstUseTests
     Sub FirstUseAfterAResetStartsWithTheTemplateDatabase()
         Ui.Run(Sub()
                    If Directory.Exists("K2Kakeibo") Then Directory.Delete("K2Kakeibo", True) ' left by an older build
-                   Dim dev As String = Ui.FreshData()
+                   Ui.FreshData()
                    Ui.Answer(MsgBoxResult.Yes)
                    Ui.Forms.開始.MenuItem25.PerformClick()
                    Ui.Pump()
-                   Reg_Dev = "" : BackUp_Dev = "" : DbDir = "K2Kakeibo" : BkUpDbDir = "K2Kakeibo_BackUP" ' as at a new start
-                   Ui.Forms.LoginForm1.Show()
-                   Dim d As ディレクトリ設定 = Ui.Forms.ディレクトリ設定
-                   dev &= "next/"
-                   Directory.CreateDirectory(dev)
-                   d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
-                   d.ComboBox2.Items.Add(dev) : d.ComboBox2.SelectedItem = dev
-                   Ui.Answer(MsgBoxResult.Yes, MsgBoxResult.Yes)
-                   d.Button1.PerformClick()
-                   Ui.Pump()
+                   Dim dev As String = Ui.FreshData() ' the next start's first use
                    Assert.DoesNotContain(Ui.Shown, Function(m) m.StartsWith("今まで使っていたデータがあります"))
                    Assert.True(File.Exists(dev & "K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
                    Assert.True(Ui.Forms.開始.Visible)
