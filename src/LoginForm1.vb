@@ -61,11 +61,15 @@ Public Class LoginForm1
     ''' 開始, shown from Load, gets no Activated on Mono: there the window manager activates a form
     ''' after Show, and this form, shown after its Load, takes the activation. It is handed on to 開始
     ''' once, so that 開始 skips this first activation and reloads on the next, as on Windows.
+    ''' Start_Main's zero size does not take there either (the window manager holds the form to the
+    ''' size that its fixed border asked for, or to Mono's smallest), and a form hidden before the
+    ''' window manager has shown it is shown all the same: so it hides here, once shown.
     ''' </summary>
     Private Sub LoginForm1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If SwNinsho And Not Enabled Then
             SwNinsho = False
             開始.Activate()
+            Hide()
         End If
     End Sub
     Private Sub Cureent_User_Set_Shori_Call()

@@ -74,8 +74,10 @@ Public Class LoginTests
                    Directory.Delete(dev & "K2Kakeibo_BkUp/AutoBackup_Before", True)
                    Sw_FirstUse = False ' as at a new start
                    Ui.Forms.LoginForm1.Show()
-                   Ui.Pump()
+                   Ui.Forms.LoginForm1.Activate() ' as Application.Run does with its main form
+                   Ui.PumpUntil(Function() Form.ActiveForm Is Ui.Forms.開始)
                    Assert.True(Ui.Forms.開始.Visible)
+                   Assert.Equal(Size.Empty, Ui.ScreenRoom(Ui.Forms.LoginForm1)) ' the sign-in window takes no room on the screen
                    Assert.Equal(dev & "K2Kakeibo", Ui.Forms.開始.Label5.Text)
                    Assert.True(File.Exists(dev & "K2Kakeibo_BkUp/AutoBackup_Before/K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
                End Sub)

@@ -95,6 +95,19 @@ Friend Module Ui
         Next
     End Sub
 
+    ''' <summary>The room a form's window takes on the screen as the X server holds it (through Mono's
+    ''' own call of Xlib): its size while mapped, none while unmapped.</summary>
+    Function ScreenRoom(ByVal f As Form) As Size
+        Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim swf As Reflection.Assembly = GetType(Form).Assembly
+        Dim x11 As Type = swf.GetType("System.Windows.Forms.XplatUIX11")
+        Dim hwnd As Object = swf.GetType("System.Windows.Forms.Hwnd").GetMethod("ObjectFromHandle").Invoke(Nothing, {f.Handle})
+        Dim args() As Object = {x11.GetField("DisplayHandle", Hidden).GetValue(Nothing), hwnd.GetType().GetField("whole_window", Hidden).GetValue(hwnd), Activator.CreateInstance(swf.GetType("System.Windows.Forms.XWindowAttributes"))}
+        x11.GetMethod("XGetWindowAttributes", Hidden).Invoke(Nothing, args)
+        Dim field As Func(Of String, Integer) = Function(n) CInt(args(2).GetType().GetField(n, Hidden).GetValue(args(2)))
+        Return If(field("map_state") = 2, New Size(field("width"), field("height")), Size.Empty) ' 2: IsViewable
+    End Function
+
     ''' <summary>Lets the forms handle what is queued (events, timers).</summary>
     Sub Pump(Optional ByVal times As Integer = 20)
         For n As Integer = 1 To times
