@@ -3,6 +3,8 @@ Option Explicit On
 Public Class 利用者登録
     Private SwMod As Boolean
     Private SwDel As Boolean
+    ' Grid rows marked "Deleted" by the right-click path, after the user's password was checked.
+    Private DelRows As New List(Of Integer)
     Private Cur_User As String
     Private DGV601D As DataSet
     Private DGV601T As DataTable
@@ -97,6 +99,7 @@ Public Class 利用者登録
         Dim tmp As Integer
         Dim rtn As Integer
         Dim tmpPath As String
+        Dim Deleting As New List(Of Integer)
 
         'Create next working arrays --------------------------------
         'DGV+1
@@ -125,23 +128,19 @@ Public Class 利用者登録
             End If
             ' Grid rows are never removed, only marked "Deleted", so grid row DGV still matches
             ' slot DGV+1 of the 1-based snapshot arrays taken above.
-            If tmpName = "Deleted" Then 'この行は項目の削除
+            ' Only a row marked by the right-click path is deleted; "Deleted" typed into the cell is
+            ' taken as an ID below.
+            If tmpName = "Deleted" And DelRows.Contains(DGV) Then 'この行は項目の削除
                 i = DGV + 1 'Reg_Name array値 は+1している
                 rtn = MsgBox(Name1(i) & " " & Alias1(i) & " が使用していたデータとバックアップフォルダを削除しますか　?　 ＜注意＞削除すると復活はできません", MsgBoxStyle.YesNo)
+                ' The folders are deleted only after the register is saved, below.
                 If rtn = vbYes Then
-                    tmpPath = Folder1(i)
-                    Try
-                        System.IO.Directory.Delete(tmpPath, True)
-                        tmpPath = BkUpFolder1(i)
-                        System.IO.Directory.Delete(tmpPath, True)
-                    Catch ex As Exception
-
-                    End Try
-
+                    Deleting.Add(i)
                 End If
             Else
                 If tmpName = "" Then
                     MsgBox("利用者IDは必須です")
+                    Reg_Get()
                     Return
                 End If
                 ' Crypt_Sub is used here only to check the ID's characters; the encrypted result
@@ -149,6 +148,7 @@ Public Class 利用者登録
                 Pswd = tmpName : Crypt_Sub()
                 If PswdErr Then 'Pswd 暗号化にエラーがあった場合、PswdErrChr に＜異常チェッカー > が入っている
                     MsgBox(PswdErrChr & "は使えない文字です(利用者Idは大小英字、数字と_-で構成してください)")
+                    Reg_Get()
                     Return
                 End If
 
@@ -169,6 +169,7 @@ Public Class 利用者登録
                     If tmpName = T AndAlso DGV <> tmp Then
                         'ID check error-------------------
                         MsgBox("同じIDは登録できません")
+                        Reg_Get()
                         Exit Sub
                     End If
                 Next
@@ -181,7 +182,8 @@ Public Class 利用者登録
                 End If
 
                 ' JJ counts kept rows, so the register is rebuilt without gaps. For example, with
-                ' 3 users where row 1 is "Deleted", users 2 and 3 become slots 1 and 2.
+                ' 3 users where row 1 is "Deleted", users 2 and 3 become slots 1 and 2. A later row
+                ' that fails a check above reloads the register (Reg_Get) before returning.
                 JJ = JJ + 1
                 i = JJ
                 'Reg_Name,Alias,Pswd,Folder,BkUpFolder,....Register -------------
@@ -217,14 +219,22 @@ Public Class 利用者登録
         Next
 
         'JJ head-------------------------------------------------------------------
-        Reg_Cnt = JJ
-        ' Reg_Cnt and the Reg_ arrays have already been replaced at this point. Only Reg_Put is
-        ' skipped.
-        If Reg_Cnt = 0 Then
+        ' With no row kept the Reg_ arrays are untouched, so the register stays as it was.
+        If JJ = 0 Then
             MsgBox("利用者は最低一名は登録してください")
             Return
         End If
+        Reg_Cnt = JJ
         Reg_Put()
+        For Each i In Deleting
+            For Each tmpPath In {Folder1(i), BkUpFolder1(i)}
+                Try
+                    System.IO.Directory.Delete(tmpPath, True)
+                Catch ex As Exception
+                    If tmpPath <> "" Then MsgBox(tmpPath & " を削除できませんでした")
+                End Try
+            Next
+        Next
         Reg_Get()
         'Trace Current User
         j = 0
@@ -258,7 +268,8 @@ Public Class 利用者登録
         ' row before right-clicking.
         Dim row As Integer = cell.RowNumber
         Dim tmpPswd As String
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        ' The add-new row (row = Rows.Count) has no table row behind it.
+        If e.Button = Windows.Forms.MouseButtons.Right AndAlso row < DGV601T.Rows.Count Then
             '        DGV1の行の場所がデータ行なら、DGV1から選択された項目を削除
             i = MsgBox("ユーザ　" & DGV601T.Rows(row)(0) & "　を削除しますか?", MsgBoxStyle.YesNo)
             If i = vbYes Then
@@ -271,9 +282,10 @@ Public Class 利用者登録
                         Exit For
                     End If
                 Next
-                ' j = 0 means the ID is not in the register (for example a blank or new row), and
-                ' the method returns without a message.
-                If j = 0 Then
+                ' j must be the row's own slot (row + 1): otherwise the ID is not in the register
+                ' (for example a blank or new row) or was typed over another user's, and the method
+                ' returns without a message.
+                If j <> row + 1 Then
                     Return
                 End If
                 ' Decrypt_Sub turns PswdAngo into Pswd, which is then compared with the typed
@@ -281,6 +293,7 @@ Public Class 利用者登録
                 PswdAngo = Reg_Pswd(j) : Decrypt_Sub()
                 If Pswd = tmpPswd Then
                     DGV601T.Rows(row)(0) = "Deleted"
+                    DelRows.Add(row)
 
                     SwMod = True : SwDel = True
                 Else

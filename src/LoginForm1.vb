@@ -11,6 +11,7 @@ Public Class LoginForm1
         If objDubleExe.WaitOne(0, False) = False Then
             MsgBox("すでに起動しています")
             Application.Exit()
+            Exit Sub
         End If
 
 
@@ -96,15 +97,18 @@ Public Class LoginForm1
                             DeleteSetting(Reg_Appl)
                             MsgBox("初期値化が終わりました。いったん終わりますので、再度起動してください")
                             Application.Exit()
+                            Exit Sub
                         End If
                         MsgBox("一旦終了します")
                         Application.Exit()
+                        Exit Sub
                     End If
 
                 Else
 
                     MsgBox("搭載を確認してやり直してください 一旦終了します")
                     Application.Exit()
+                    Exit Sub
                 End If
             End If
         End If
@@ -163,8 +167,8 @@ Public Class LoginForm1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Cureent_User_Set_Shori_Call starts the main screen itself, or folder setup instead.
         Cureent_User_Set_Shori_Call()
-        Call Start_Main()
     End Sub
 
     ''' <summary>
@@ -179,7 +183,6 @@ Public Class LoginForm1
             Call Decrypt_Sub()
             If Pswd = TextBox2.Text Then
                 Cureent_User_Set_Shori_Call()
-                Call Start_Main()
                 SwNinsho = False
             Else
                 Label3.Text = "パスワード　エラー"

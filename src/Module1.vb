@@ -688,7 +688,10 @@ Module Module1
             My_Title = fields(1)
         End If
 
+        ' Settings stored by the old version take its branch; any other, or none, are read as this
+        ' version's (no Reg_Cnt stored means first use).
         Buf2 = Version_No
+        If Buf.Split("@")(0) = Old_Version_No Then Buf2 = Old_Version_No
         Select Case Buf2
             Case Old_Version_No
                 Dim fields() As String = Buf.Split("@")
@@ -809,7 +812,7 @@ Module Module1
 
     End Sub
     Sub Reg_Del()
-        DeleteSetting(Reg_Appl, "Device")
+        DeleteSetting(Reg_Appl, Reg_Key, "Device")
     End Sub
 
     Sub Kitenbi_Zan_Keisan()

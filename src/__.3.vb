@@ -18,6 +18,8 @@ Public Class 開始
         End If
     End Sub
     Private Sub 開始_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' With no device registered New has left the form disabled with its timer off, as Activated does.
+        If Reg_Dev = "None" Then Exit Sub
         Map_start()
     End Sub
 
@@ -73,7 +75,7 @@ Public Class 開始
         End If
         strDate = strdays(0)
         strdays = strDate.Split("/")
-        ' The weekday is fixed here, and Timer1_Tick reuses it on every tick.
+        ' Timer1_Tick computes the weekday again on every tick, so it follows the date past midnight.
         Youbi = WeekdayName(Weekday(NowTimeU), False, FirstDayOfWeek.System)
     End Sub
 #End Region
@@ -86,6 +88,7 @@ Public Class 開始
         Dim NowTimeU As String = Now
         Dim strDate As String = NowTimeU
         Dim strdays() As String = strDate.Split(" ")
+        Youbi = WeekdayName(Weekday(CDate(NowTimeU)), False, FirstDayOfWeek.System)
         Label2.Text = "今日は" & strdays(0) & "　" & Youbi & "　時刻は" & strdays(1) & "です"
         If Iss > 0 Then
             ' Jss cycles 1..Iss, wrapping back to 1 after the last picture.
@@ -166,7 +169,8 @@ Public Class 開始
             ' looking at.
             Timer1.Enabled = False
             Dim responce As MsgBoxResult = MsgBox("この画像を消しますか？", MsgBoxStyle.YesNo)
-            If (responce = MsgBoxResult.Yes) Then
+            ' PictW is empty while no picture of haikei has been shown: there is nothing to delete.
+            If (responce = MsgBoxResult.Yes) And PictW <> "" Then
                 ' The deleted path stays in haikei_pic until Map_start runs again. Loading it then
                 ' throws, and the Catch below absorbs it.
                 File.Delete(PictW)

@@ -59,9 +59,10 @@ Public Class ディレクトリ設定
                 Dim kdb As String = Dirnm & "\KakeiboDb"
                 If Directory.Exists(kdb) Then
                     ans = MsgBox("指定された装置には、すでに家計簿があります " & Dirnm & " そのまま使いますか?　　　はい=そのまま使う　　　いいえ:初期化(空に)する(以前のデータが消滅します)　　　キャンセル:処理取り止め", MsgBoxStyle.YesNoCancel)
-                    ' Cancel also goes to Finish, so the new drive is recorded and the save below
-                    ' still runs.
-                    If ans = vbYes Or ans = vbCancel Then
+                    ' Cancel stops here, saving nothing; Yes goes to Finish, so the new drive is
+                    ' recorded and the save below still runs.
+                    If ans = vbCancel Then Exit Sub
+                    If ans = vbYes Then
                         GoTo Finish
                     End If
                     If ans = vbNo Then
@@ -78,7 +79,7 @@ Public Class ディレクトリ設定
                     FromDir = Reg_Folder(Reg_Current)
                     If Directory.Exists(FromDir) Then
                         ans = MsgBox("今まで使っていたデータがあります " & FromDir & " コピーしますか ?　　　 はい:コピーする(以前のデータも残しています　削除はご自分でしてください)    いいえ:空の状態で作成する　　　キャンセル:処理取り止め", MsgBoxStyle.YesNoCancel)
-                        ' This cancel is the only path that leaves without saving anything.
+                        ' This cancel, like the one above, leaves without saving anything.
                         If ans = vbCancel Then
                             Exit Sub
                         Else
@@ -87,6 +88,8 @@ Public Class ディレクトリ設定
                                 FromDir = Reg_Folder(Reg_Current)
                                 ToDir = Dirnm
                                 Folder_Settei()
+                                ' A file that could not be copied leaves the new folder unregistered.
+                                If SWOK = False Then Exit Sub
                             Else
                                 Http_DownLoad()
 
@@ -308,6 +311,7 @@ Finish:
         Dim fromfil As String
         Dim tofr As String
         Dim tdir As String
+        SWOK = True
         ' Copying happens only into a new target folder; an existing target is left untouched.
         If System.IO.Directory.Exists(ToDir) = False Then
             System.IO.Directory.CreateDirectory(ToDir)
@@ -332,9 +336,9 @@ Finish:
                         If File.Exists(tofr) = False Then
                             Try
                                 System.IO.File.Copy(fromfil, tofr, False)
-                                System.IO.File.Copy(fromfil, tofr, False)
                             Catch ex As Exception
-
+                                MsgBox(fromfil & " をコピーできませんでした　" & ex.Message)
+                                SWOK = False
                             End Try
                         End If
 

@@ -60,6 +60,22 @@ Public Class FirstUseTests
                    End Try
                End Sub)
     End Sub
+
+    ' Settings of the old version are read (devices from "Device"), and Reg_Del removes "Device".
+    <Fact>
+    Sub OldVersionSettingsAreRead()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   DeleteSetting(Reg_Appl)
+                   SaveSetting(Reg_Appl, Reg_Key, "Version", Old_Version_No & "@わが家@Yob1")
+                   SaveSetting(Reg_Appl, Reg_Key, "Device", dev & "@" & dev & "b/@d@b@chu")
+                   Reg_Dev = "" : Reg_Get()
+                   Assert.Equal(dev, Reg_Dev)
+                   Assert.Equal(dev & "b/", BackUp_Dev)
+                   Reg_Del()
+                   Assert.Equal("None", GetSetting(Reg_Appl, Reg_Key, "Device", "None"))
+               End Sub)
+    End Sub
 End Class
 
 Public Class LoginTests
@@ -110,23 +126,62 @@ Public Class LoginTests
                End Sub)
     End Sub
 
-    ' A start with the data folder gone, answered "not connected": the notice 初期設定依頼 hands the
-    ' manual page to the opener and the program ends (My.Application's run returns).
+    ' A start with the data folder gone, answered "not connected": the program ends (My.Application's
+    ' run returns) as its message says, without going on to 開始 (and its notice 初期設定依頼).
     <Fact>
-    Sub MissingDataFolderAtStartOpensTheManualAndEnds()
+    Sub MissingDataFolderAtStartEnds()
         Ui.Run(Sub()
                    Dim dev As String = Ui.FreshData()
                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                        f.Dispose()
                    Next
+                   Ui.Forms.開始 = Nothing
                    MdbCon.Close() : SwMdbCon = False : Sw_Check_Dir = False : Sw_FirstUse = False
                    Directory.Move(dev & "K2Kakeibo", dev & "moved")
-                   Dim opened As Func(Of String) = Ui.Browser()
                    Ui.Answer(MsgBoxResult.No)
                    WindowsApplication1.My.MyProject.Application.Run(New String() {})
                    Ui.Pump()
                    Assert.Contains("搭載を確認してやり直してください 一旦終了します", Ui.Shown)
-                   Assert.Equal(HelpUrl, opened())
+                   Assert.Null(Ui.Forms.m_開始)
+               End Sub)
+    End Sub
+
+    ' The same start answered "connected", "not anew" and "reset": the settings are erased and the
+    ' program ends without 開始.
+    <Fact>
+    Sub MissingDataFolderAtStartResetEnds()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   Ui.Forms.開始 = Nothing : Ui.Forms.LoginForm1.Dispose()
+                   MdbCon.Close() : SwMdbCon = False : Sw_Check_Dir = False : Sw_FirstUse = False
+                   Directory.Move(dev & "K2Kakeibo", dev & "moved")
+                   Ui.Answer(MsgBoxResult.Yes, MsgBoxResult.No, MsgBoxResult.Yes)
+                   Ui.Forms.LoginForm1.Show()
+                   Ui.Pump()
+                   Assert.Equal("None", GetSetting(Reg_Appl, Reg_Key, "Reg_Cnt", "None"))
+                   Assert.Null(Ui.Forms.m_開始)
+               End Sub)
+    End Sub
+
+    ' A user with a password and the data folder gone, answered "connected" and "anew": the password
+    ' opens folder setup alone, not 開始 as well.
+    <Fact>
+    Sub PasswordWithMissingDataFolderOpensFolderSetupOnly()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   Pswd = "pw" : Crypt_Sub() : Reg_Pswd(1) = PswdAngo : Reg_Put()
+                   Ui.Forms.開始 = Nothing : Ui.Forms.LoginForm1.Dispose()
+                   MdbCon.Close() : SwMdbCon = False : Sw_Check_Dir = False : Sw_FirstUse = False
+                   Directory.Move(dev & "K2Kakeibo", dev & "moved")
+                   Dim l As LoginForm1 = Ui.Forms.LoginForm1
+                   l.Show()
+                   l.ListBox1.SelectedIndex = 0
+                   Ui.Handler(l, "ListBox1_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                   l.TextBox2.Text = "pw"
+                   Ui.Answer(MsgBoxResult.Yes, MsgBoxResult.Yes)
+                   Ui.Handler(l, "TextBox2_KeyUp", New KeyEventArgs(Keys.Enter))
+                   Assert.True(Ui.Forms.ディレクトリ設定.Visible)
+                   Assert.Null(Ui.Forms.m_開始)
                End Sub)
     End Sub
 End Class
@@ -137,6 +192,8 @@ Public Class StartScreenTests
     Sub PictureShowAndDelete()
         Ui.Run(Sub()
                    Ui.FreshData()
+                   Ui.Answer(MsgBoxResult.Yes) ' no picture shown yet: nothing to delete
+                   Ui.Handler(Ui.Forms.開始, "PictureBox1_MouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                    Ui.Forms.開始.Dispose()
                    For Each n As String In {"No1.jpg", "No2.jpg"}
                        Using b As New Bitmap(40, 30)
@@ -183,6 +240,53 @@ Public Class StartScreenTests
                    Assert.True(File.Exists(dev & "K2Kakeibo/KakeiboDb/Kakeibo1.k2k"))
                    Assert.Equal(dev & "K2Kakeibo", GetSetting(Reg_Appl, Reg_Key, "Reg_Folder1", ""))
                    Assert.Equal(dev, Reg_Dev)
+                   ' Back to the old device, which holds a ledger: Cancel (処理取り止め) changes nothing.
+                   Ui.Forms.開始.MenuItem15.PerformClick()
+                   d = Ui.Forms.ディレクトリ設定
+                   d.ComboBox1.Items.Add(old) : d.ComboBox1.SelectedItem = old
+                   d.ComboBox2.Items.Add(old) : d.ComboBox2.SelectedItem = old
+                   Ui.Answer(MsgBoxResult.Yes, MsgBoxResult.Cancel)
+                   d.Button1.PerformClick()
+                   Assert.Equal(dev & "K2Kakeibo", GetSetting(Reg_Appl, Reg_Key, "Reg_Folder1", ""))
+                   Assert.Equal(dev, Reg_Dev)
+               End Sub)
+    End Sub
+
+    ' A new device too small for the data: the copy fails, is told, and the old folder stays registered.
+    <Fact>
+    Sub ChangeToADeviceTooSmall()
+        Ui.Run(Sub()
+                   Dim old As String = Ui.FreshData()
+                   Dim dev As String = old & "small/"
+                   Directory.CreateDirectory(dev)
+                   Shell("mount -t tmpfs -o size=64k tmpfs " & dev, AppWinStyle.Hide, True)
+                   If Not File.ReadAllText("/proc/mounts").Contains(" " & old & "small ") Then Return
+                   Try
+                       Ui.Forms.開始.MenuItem15.PerformClick()
+                       Dim d As ディレクトリ設定 = Ui.Forms.ディレクトリ設定
+                       d.ComboBox1.Items.Add(dev) : d.ComboBox1.SelectedItem = dev
+                       d.ComboBox2.Items.Add(old) : d.ComboBox2.SelectedItem = old
+                       Ui.Answer(MsgBoxResult.Yes)
+                       d.Button1.PerformClick()
+                       Assert.Contains(Ui.Shown, Function(m) m.Contains("をコピーできませんでした"))
+                       Assert.Equal(old & "K2Kakeibo", GetSetting(Reg_Appl, Reg_Key, "Reg_Folder1", ""))
+                   Finally
+                       MdbCon.Close() : SwMdbCon = False
+                       Shell("umount " & dev, AppWinStyle.Hide, True)
+                   End Try
+               End Sub)
+    End Sub
+
+    ' With no device registered (old settings without one) 開始 waits for ディレクトリ設定, its timer off.
+    <Fact>
+    Sub NoDeviceLeavesTheStartScreenIdle()
+        Ui.Run(Sub()
+                   Ui.FreshData()
+                   Ui.Forms.開始 = Nothing
+                   Reg_Dev = "None"
+                   Ui.Forms.開始.Show()
+                   Ui.Pump()
+                   Assert.False(Ui.Forms.開始.Timer1.Enabled)
                End Sub)
     End Sub
 
@@ -273,6 +377,58 @@ Public Class UserTests
                    Ui.Answer(MsgBoxResult.No)
                    f.Button1.PerformClick()
                    Assert.Equal("1", GetSetting(Reg_Appl, Reg_Key, "Reg_Cnt", ""))
+               End Sub)
+    End Sub
+
+    ' Adds user hanako with the folder <dev>h and returns 利用者登録 opened anew.
+    Private Function WithHanako(ByVal dev As String) As 利用者登録
+        Ui.Forms.開始.MenuItem20.PerformClick()
+        CType(Ui.Forms.利用者登録.DataGrid1.DataSource, DataSet).Tables(0).Rows(1).ItemArray = {"hanako", "花子", ""}
+        Ui.Forms.利用者登録.Button1.PerformClick()
+        Reg_Folder(2) = dev & "h" : Reg_Put() : Directory.CreateDirectory(dev & "h")
+        Ui.Forms.利用者登録.Show()
+        Return Ui.Forms.利用者登録
+    End Function
+
+    ' "Deleted" typed into a user's ID cell deletes nothing; a right click on the add-new row does nothing.
+    <Fact>
+    Sub TypedDeletionMarkerDeletesNothing()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   Dim f As 利用者登録 = WithHanako(dev)
+                   Dim t As DataTable = CType(f.DataGrid1.DataSource, DataSet).Tables(0)
+                   f.DataGrid1.CurrentCell = New DataGridCell(t.Rows.Count, 0)
+                   Ui.Handler(f, "DataGrid1_MouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0), f.DataGrid1)
+                   t.Rows(1)(0) = "Deleted"
+                   Ui.Answer(MsgBoxResult.Yes)
+                   f.Button1.PerformClick()
+                   Assert.True(Directory.Exists(dev & "h"))
+                   Assert.Equal("2", GetSetting(Reg_Appl, Reg_Key, "Reg_Cnt", ""))
+               End Sub)
+    End Sub
+
+    ' A save that stops at a bad row, or with every user deleted, keeps the register and the folders.
+    <Fact>
+    Sub FailedSaveKeepsUsersAndFolders()
+        Ui.Run(Sub()
+                   Dim dev As String = Ui.FreshData()
+                   Dim f As 利用者登録 = WithHanako(dev)
+                   Dim t As DataTable = CType(f.DataGrid1.DataSource, DataSet).Tables(0)
+                   f.DataGrid1.CurrentCell = New DataGridCell(1, 0)
+                   Ui.Answer(MsgBoxResult.Yes, "")
+                   Ui.Handler(f, "DataGrid1_MouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0), f.DataGrid1)
+                   t.Rows(2).ItemArray = {"", "x", ""} ' a row without ID
+                   Ui.Answer(MsgBoxResult.Yes)
+                   f.Button1.PerformClick()
+                   Assert.True(Directory.Exists(dev & "h"))
+                   Assert.Equal("hanako", Reg_Name(2))
+                   f.DataGrid1.CurrentCell = New DataGridCell(0, 0)
+                   Ui.Answer(MsgBoxResult.Yes, "")
+                   Ui.Handler(f, "DataGrid1_MouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0), f.DataGrid1)
+                   t.Rows(2)(1) = ""
+                   Ui.Answer(MsgBoxResult.No, MsgBoxResult.No)
+                   f.Button1.PerformClick()
+                   Assert.Equal(2, CInt(Reg_Cnt))
                End Sub)
     End Sub
 End Class
