@@ -102,6 +102,7 @@ Public Class 入力費目紐付
             DGV501T.Rows.Add(W1, W2, W3, W4, W5)
         Loop
         DataGrid2.SetDataBinding(DGV501D, "tbl501")
+        CType(CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).List, DataView).AllowNew = False   ' no new row: Mono's grid would edit row 0 of an empty read-only list on focus and throw
         CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
         MdbReader.Close()
         MdbCmd.Dispose()
@@ -296,37 +297,38 @@ Public Class 入力費目紐付
         TextBox4.Focus()
     End Sub
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         ' 0 to 4 follow the menu order: cash, transfer, income, carry-over, balance.
         WProno = 0
         Himoku_Ichiran()
     End Sub
-    Private Sub Kirikae_Check()
+    Private Function Kirikae_Check() As Boolean
         If SwMod AndAlso SwMod Then
             If MsgBox("登録しないで切り替えますか", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
-                Exit Sub
+                Return False
             Else
                 SwMod = False
             End If
         End If
-    End Sub
+        Return True
+    End Function
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         WProno = 1
         Himoku_Ichiran()
     End Sub
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         WProno = 2
         Himoku_Ichiran()
     End Sub
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         WProno = 3
         Himoku_Ichiran()
     End Sub
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         WProno = 4
         Himoku_Ichiran()
     End Sub
@@ -346,7 +348,7 @@ Public Class 入力費目紐付
     'TextBox6にて改行での処理
     Private Sub TextBox6_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyUp
         If e.KeyCode = Keys.Enter Then
-            Bef_Text6 = TextBox5.Text
+            Bef_Text6 = TextBox6.Text
         End If
     End Sub
 
@@ -389,7 +391,7 @@ Public Class 入力費目紐付
     End Sub
 
     Private Sub Title_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Title.Click
-        Kirikae_Check()
+        If Not Kirikae_Check() Then Exit Sub
         ' Cycles through 0 to UBound(Sw_KichoPro). For example, with an upper bound of 4, clicking
         ' at 4 goes back to 0.
         WProno += 1

@@ -247,6 +247,7 @@ Public Class 費目変換
         Loop
         ' Rebinding after the rows are added shows the refilled table.
         DataGrid1.SetDataBinding(DGV501D, "tbl501")
+        CType(CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).List, DataView).AllowNew = False   ' no new row: Mono's grid would edit row 0 of an empty read-only list on focus and throw
         CType(BindingContext(DGV501D, "tbl501"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
         MdbReader.Close()                   '  ReaderをCloseする。
         MdbCmd.Dispose()
@@ -320,12 +321,12 @@ Public Class 費目変換
         Dim iw As String
         MdbCmd = MdbCon.CreateCommand
         For i = 1 To Fcnt
-            ' Entries are matched on all four fields, so the same item name under other categories
-            ' is left alone. This table uses himokusho/himokuchu/himokudai, while the item table
-            ' uses himokuShou.
+            ' Entries are matched on all four fields and the entry type (two types share a table), so
+            ' the same item name under other categories or another type is left alone. This table
+            ' uses himokusho/himokuchu/himokudai, while the item table uses himokuShou.
             cw = " where himoku=? and himokusho=?" & _
                                  " and himokuchu=?" & _
-                                 " and himokudai=?"
+                                 " and himokudai=? and kubun=?"
             iw = " himoku=?" & _
                               ",himokusho=?" & _
                               ",himokuchu=?" & _
@@ -333,16 +334,17 @@ Public Class 費目変換
             MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Kiroku(WProno) & " set " & iw & cw &
                             "", MdbCon)
             ' OleDb binds parameters by position. The four target values fill the SET placeholders
-            ' first, then the four source values fill WHERE, so this order must match the SQL
-            ' text. Nothing is sent as an empty string.
-            For Each pv As String In {THin, TSho, TChu, TDai, FHin(i), FSho(i), FChu(i), FDai(i)}
+            ' first, then the four source values and the type fill WHERE, so this order must match
+            ' the SQL text. Nothing is sent as an empty string.
+            For Each pv As String In {THin, TSho, TChu, TDai, FHin(i), FSho(i), FChu(i), FDai(i), FKbn(i)}
                 MdbCmd.Parameters.AddWithValue("?", If(pv, ""))
             Next
             aa = MdbCmd.ExecuteNonQuery()
         Next
 
-        ' An error in the loop above is not caught. An error in either loop below ends both
-        ' silently, and updates already run are kept because no transaction is used.
+        ' An error in the loop above is not caught. An error in either loop below ends both and is
+        ' shown; updates already run are kept because no transaction is used, and the screen stays
+        ' open so that the merge can be run again.
         Try
             For i = 1 To Fcnt
                 ' The conversion table is matched on 品目 alone, so every conversion row holding a
@@ -370,6 +372,8 @@ Public Class 費目変換
                 aa = MdbCmd.ExecuteNonQuery()
             Next
         Catch ex As Exception
+            MsgBox("統合処理でエラーが発生しました　" & ex.Message)
+            Exit Sub
         End Try
 
         MdbCmd.Dispose()
@@ -470,12 +474,11 @@ Public Class 費目変換
     End Sub
 
     Private Sub Before_Hyoji()
+        ' Local w1 to w4, so the row last clicked in DataGrid1 stays the one DataGrida_MouseUp takes.
+        Dim w1, w2, w3, w4 As String
         DGVb01T.Clear()
         DataGridb.Refresh()
         For i = 1 To Fcnt
-            ' w1 to w4 are reused here, so afterwards they hold the last listed item rather than
-            ' the row last clicked in DataGrid1. DataGrida_MouseUp then takes that item as the
-            ' target.
             w1 = FHin(i)
             w2 = FSho(i)
             w3 = FChu(i)
@@ -483,6 +486,7 @@ Public Class 費目変換
             DGVb01T.Rows.Add(w1, w2, w3, w4)
         Next
         DataGridb.SetDataBinding(DGVb01D, "tblb01")
+        CType(CType(BindingContext(DGVb01D, "tblb01"), CurrencyManager).List, DataView).AllowNew = False   ' no new row: Mono's grid would edit row 0 of an empty read-only list on focus and throw
         CType(BindingContext(DGVb01D, "tblb01"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
 
     End Sub
@@ -494,6 +498,7 @@ Public Class 費目変換
             DGVa01T.Rows.Add(THin, TSho, TChu, TDai)
         End If
         DataGrida.SetDataBinding(DGVa01D, "tbla01")
+        CType(CType(BindingContext(DGVa01D, "tbla01"), CurrencyManager).List, DataView).AllowNew = False   ' no new row: Mono's grid would edit row 0 of an empty read-only list on focus and throw
         CType(BindingContext(DGVa01D, "tbla01"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
 
     End Sub

@@ -228,11 +228,15 @@ Public Class KichoTests
                    t.TextBox1.Text = "ぎゅうにゅう"
                    Key(t.TextBox1, Keys.Enter) : Key(t.TextBox1, Keys.Enter)
                    Assert.Equal("gyuunyuu", t.TextBox2.Text)
+                   t.Sword.Text = "zz" : Key(t.Sword, Keys.Enter)
+                   Ui.Raise(t.DataGrid2, "OnEnter", EventArgs.Empty)  ' an empty list takes the focus
                    t.TextBox3.Text = "PAN品"                 ' Enter twice copies the categories of a known item
                    Key(t.TextBox3, Keys.Enter) : Key(t.TextBox3, Keys.Enter)
                    Assert.Equal({"主食", "食費", "生活費"}, {t.TextBox4.Text, t.TextBox5.Text, t.TextBox6.Text})
                    Assert.Equal(1, t.DataGrid2.VisibleRowCount)
                    t.TextBox3.Text = "牛乳" : t.TextBox4.Text = "飲料"
+                   Ui.Answer(MsgBoxResult.Cancel) : t.MenuItem3.PerformClick()   ' Cancel keeps the table
+                   Assert.Equal("現金支出の記帳", t.Title.Text)
                    t.Button3.PerformClick()
                    Assert.Equal("gyuunyuu:ぎゅうにゅう:牛乳", Rows("select romaji||':'||kana||':'||himoku r from GenkinHenkan where himoku='牛乳'"))
                    Assert.Equal("飲料:食費:生活費", Rows("select himokuShou||':'||himokuChu||':'||himokuDai r from GenkinHimoku where himoku='牛乳'"))
@@ -273,10 +277,12 @@ Public Class KichoTests
                    Dim k As 記帳 = Kicho("mizu")
                    Sql("insert into GenkinHimoku values(?,?,?,?)", "ミネラル", "飲料", "食費", "生活費")
                    Sql("insert into Kiroku values(?,?,?,?,?,?,?,?,?)", "2024/01/02", "MIZU品", "ミズ", 100, "主食", "食費", "生活費", "", "現金支出の記帳")
+                   Sql("insert into Kiroku values(?,?,?,?,?,?,?,?,?)", "2024/01/03", "MIZU品", "ミズ", 50, "主食", "食費", "生活費", "", "振込支出の記帳")
                    Sw_TogouShori_Bkup = True                  ' set by バックアップ
                    Try
                        k.MenuItem14.PerformClick()
                        Dim h As 費目変換 = Ui.Forms.費目変換
+                       h.Button3.PerformClick() : Ui.Raise(h.DataGridb, "OnEnter", EventArgs.Empty)   ' reset, then the empty list takes the focus
                        Click(h.DataGrid1, 0, MouseButtons.Left)   ' MIZU品 ...
                        Click(h.DataGridb, -1, MouseButtons.Left)  ' ... is merged
                        Click(h.DataGrid1, 1, MouseButtons.Left)   ' ミネラル ...
@@ -284,11 +290,16 @@ Public Class KichoTests
                        Ui.Answer(MsgBoxResult.Yes)                ' another target replaces it
                        Click(h.DataGrida, -1, MouseButtons.Left)
                        Assert.Equal({1, 1}, {h.DataGridb.VisibleRowCount, h.DataGrida.VisibleRowCount})
+                       Sql("create trigger t before update on GenkinHimoku begin select raise(abort, 'busy'); end")
+                       h.Button1.PerformClick()                   ' an error is shown and the screen stays for another run
+                       Assert.Contains(Ui.Shown, Function(m) m.StartsWith("統合処理でエラーが発生しました"))
+                       Sql("drop trigger t")
                        h.Button1.PerformClick()
+                       Assert.True(h.IsDisposed)
                    Finally
                        Sw_TogouShori_Bkup = False
                    End Try
-                   Assert.Equal("ミネラル:飲料", Rows("select himoku||':'||himokuSho r from Kiroku"))
+                   Assert.Equal("ミネラル:飲料 | MIZU品:主食", Rows("select himoku||':'||himokuSho r from Kiroku order by day"))   ' only its entry type
                    Assert.Equal("ミネラル", Rows("select himoku r from GenkinHenkan"))
                End Sub)
     End Sub
