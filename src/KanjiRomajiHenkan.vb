@@ -106,7 +106,7 @@ Module KanjiRomajiHenkan
         b1(78) = "be"
         b1(79) = "bo"
         b1(80) = "wo"
-        b1(81) = "vi"
+        b1(81) = "vu"
 
 
         h = "あいうえおかきくけこさしすせそたちつてとなにぬねのはひふへほ"
@@ -250,10 +250,12 @@ Module KanjiRomajiHenkan
         h1(57) = "rilyo"
         h2(57) = "ryo"
 
-        h1(58) = "uli"
-        h2(58) = "wi"
-        h1(59) = "ule"
-        h2(59) = "we"
+        ' kuli and kule sit here, since each pattern that holds uli, ule or ulo must come before
+        ' those three, which close the list.
+        h1(58) = "kuli"
+        h2(58) = "qwi"
+        h1(59) = "kule"
+        h2(59) = "qwe"
 
         h1(60) = "gilya"
         h2(60) = "gya"
@@ -279,8 +281,6 @@ Module KanjiRomajiHenkan
 
         h1(70) = "jilya"
         h2(70) = "ja"
-        h1(71) = "jili"
-        h2(71) = "jyi"
         h1(71) = "jilyu"
         h2(71) = "ju"
         h1(72) = "jile"
@@ -343,17 +343,17 @@ Module KanjiRomajiHenkan
         h1(98) = "pilyo"
         h2(98) = "pyo"
 
-        h1(99) = "ulo"
-        h2(99) = "who"
-        h1(100) = "vila"
+        h1(99) = "jili"
+        h2(99) = "jyi"
+        h1(100) = "vula"
         h2(100) = "va"
-        h1(101) = "vili"
+        h1(101) = "vuli"
         h2(101) = "vi"
-        h1(102) = "vilu"
+        h1(102) = "vulu"
         h2(102) = "vu"
-        h1(103) = "vile"
+        h1(103) = "vule"
         h2(103) = "ve"
-        h1(104) = "vilo"
+        h1(104) = "vulo"
         h2(104) = "vo"
 
         h1(105) = "ile"
@@ -361,20 +361,24 @@ Module KanjiRomajiHenkan
 
         h1(106) = "kula"
         h2(106) = "qwa"
-        h1(107) = "kuli"
-        h2(107) = "qwi"
-        h1(108) = "kulu"
-        h2(108) = "qwu"
-        h1(109) = "kule"
-        h2(109) = "qwe"
-        h1(110) = "kulo"   : h2(110) = "qwo"
+        h1(107) = "kulu"
+        h2(107) = "qwu"
+        h1(108) = "kulo"   : h2(108) = "qwo"
+
+        h1(109) = "uli"
+        h2(109) = "wi"
+        h1(110) = "ule"
+        h2(110) = "we"
+        h1(111) = "ulo"
+        h2(111) = "who"
         ' nmax must equal the last filled h1/h2 index. THENKAN scans exactly 1..nmax.
-        nmax = 110
+        nmax = 111
 
     End Function
     Public Function KanjiRomajiLast()
         If SwKanjiRomaji = False Then Exit Function
         SwKanjiRomaji = False
+        If SwKanjiRomajiOk Then XlApp.Quit()
         XlApp = Nothing
     End Function
     ''' <summary>

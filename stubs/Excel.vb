@@ -6,4 +6,8 @@ Public Class ExcelApplication
     Public Function GetPhonetic(ByVal text As String) As String
         Return text
     End Function
+
+    ' Excel ends its process on Quit; this stand-in runs in the program and has none to end.
+    Public Sub Quit()
+    End Sub
 End Class
