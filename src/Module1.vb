@@ -311,7 +311,7 @@ Module Module1
 
         Buf1 = Cur_Day
 
-        For k = 0 To UBound(Tbl_Kiroku) - 1
+        For k = 0 To UBound(Tbl_Kiroku)
 
             Try
                 MdbCmd = New OleDbCommand("delete from " & Tbl_Kiroku(k) & _
@@ -367,6 +367,7 @@ Module Module1
             DGV1T.Rows.Add(Buf5, Buf4, Buf3.Substring(Len(Buf3) - 12, 12), Buf6, Buf7, Buf8, Buf9, Buf10)
 
         End While
+        MdbReader.Close()
 
         MdbCmd.Dispose()
 
@@ -394,6 +395,7 @@ Module Module1
             DGV1T.Rows.Add(Buf5, Buf4, Buf3.Substring(Len(Buf3) - 12, 12), Buf6, Buf7, Buf8, Buf9, Buf10)
 
         End While
+        MdbReader.Close()
         MdbCmd.Dispose()
 
         Zandaka_Hyoji()
@@ -423,7 +425,7 @@ Module Module1
         記帳.DataGrid1.CaptionText = "記帳日 " & Buf1 & _
            " 各行の左クリックはメモと記帳変更　右クリックは削除"
 
-        For k = 0 To 3
+        For k = 0 To 3 Step 2   ' Tbl_Kiroku(0 To 3) is Kiroku, Kiroku, Nyukin, Nyukin
             MdbCmd = MdbCon.CreateCommand()
             MdbCmd.CommandText = "SELECT * FROM " & Tbl_Kiroku(k) & " where day=?"
             MdbCmd.Parameters.AddWithValue("?", If(Buf1, ""))
@@ -445,6 +447,7 @@ Module Module1
                                Buf8, Buf9, Buf10)
 
             End While
+            MdbReader.Close()
 
             MdbCmd.Dispose()
 
@@ -520,6 +523,7 @@ Module Module1
 
             Exit While
         End While
+        MdbReader.Close()
 
         MdbCmd.Dispose()
 

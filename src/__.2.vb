@@ -92,7 +92,7 @@ Public Class 記帳
         Loop
         DataGrid0.SetDataBinding(DGV0D, "tbl0")
         CType(BindingContext(DGV0D, "tbl0"), CurrencyManager).Refresh()   ' Mono's grid shows rows added to a table it is bound to only after a refresh
-        TextBox4.Text = i
+        TextBox4.Text = ""
         MdbReader.Close()
         MdbCmd.Dispose()
         Close_Mdb()
@@ -482,6 +482,7 @@ Public Class 記帳
                 Hoge = Hoge & DGV1T.Rows(iHimoku).Item(1)
                 If Buf = Hoge Then
                     MsgBox("品目" & Buf & "は記帳済みです")
+                    MdbReader.Close()
                     Exit Sub
                 End If
             Next
@@ -510,6 +511,7 @@ Public Class 記帳
         Loop
         ' A reader with no rows leaves i at 0 and sends the user to registration.
         If i = 0 Then  '4.3.3 2.20,2.28 3.11.14
+            MdbReader.Close()
             Toroku_Sub()
             Exit Sub
         End If
@@ -937,7 +939,7 @@ Public Class 記帳
         Dim k As Integer = myHT.Column
         Dim j As Integer = myHT.Row
 
-        If j > DGV0T.Rows.Count Then
+        If j >= DGV0T.Rows.Count Then
             Exit Sub
         End If
         ' HitTest returns -1 for the header and for empty space.
@@ -969,6 +971,7 @@ Public Class 記帳
             Req_KetteiIchi = MsgBox(CStr(DataGrid0.Item(j, 0)) & CStr(DataGrid0.Item(j, 1)) & " を削除して良いですか？", MsgBoxStyle.OkCancel) '4.6.22
             If Req_KetteiIchi = MsgBoxResult.Ok Then
                 '3.11.14
+                Open_Mdb()
                 MdbCmd = New OleDb.OleDbCommand("delete from  " & Tbl_Henkan(ProNo) & " where romaji =? and kana=?", MdbCon)
                 MdbCmd.Parameters.AddWithValue("@romaji", CStr(DataGrid0.Item(j, 3)))
                 MdbCmd.Parameters.AddWithValue("@kana", CStr(DataGrid0.Item(j, 1)))
@@ -1005,7 +1008,7 @@ Public Class 記帳
         If DGV1T.Rows.Count = 0 Then
             Exit Sub
         End If
-        If line > DGV1T.Rows.Count Then
+        If line >= DGV1T.Rows.Count Then
             Exit Sub
         End If
         If line < 0 Then
@@ -1033,7 +1036,7 @@ Public Class 記帳
             Dim SvDGV6() As String = {""}  '4.4.21
             Dim SvDGV7() As String = {""}　　　　　'３．１１．１２
             DataGrid1.CaptionText = "記帳日 " & Cur_Day & " 各行を左クリックはメモと記帳変更、右クリックは削除"    '4.7.5
-            j = DataGrid1.VisibleRowCount - 1   '4.4.8集計行を除く
+            j = DGV1T.Rows.Count - 1   '4.4.8
 
             For i = 0 To j
                 ReDim Preserve SvDGV0(i)

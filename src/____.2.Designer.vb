@@ -39,7 +39,7 @@ Partial Class 中間集計
         Me.DataGrid1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.ReadOnly = True
-        Me.DataGrid1.Size = New System.Drawing.Size(639, 4360)
+        Me.DataGrid1.Size = New System.Drawing.Size(639, 432)
         Me.DataGrid1.TabIndex = 0
         '
         'Label1

@@ -13,7 +13,7 @@ Public Class 初期設定
         ' csv ファイルの読込
         Dim Comma() As String
         ' Encoding.Default is the system ANSI code page, so the CSV must be saved in it.
-        Dim sr As New System.IO.StreamReader(F2, System.Text.Encoding.Default)
+        Using sr As New System.IO.StreamReader(F2, System.Text.Encoding.Default)
         Dim line As String
         Dim j As Integer  '添字ポインター
         Dim msg As String  ' エラーメッセージ
@@ -65,20 +65,20 @@ Public Class 初期設定
 
             If i < 0 Then
                 i = Kamoku.IndexOf("ガス")
-                If i > 0 Then
+                If i >= 0 Then
                     Kamoku = "ガス"
                 End If
 
                 i = Kamoku.IndexOf("電気")
-                If i > 0 Then
+                If i >= 0 Then
                     Kamoku = "電気"
                 End If
                 i = Kamoku.IndexOf("電話")
-                If i > 0 Then
+                If i >= 0 Then
                     Kamoku = "電話"
                 End If
                 i = Kamoku.IndexOf("水道")
-                If i > 0 Then
+                If i >= 0 Then
                     Kamoku = "水道"
                 End If
                 S_naiyo = Comma(4)
@@ -104,25 +104,26 @@ Public Class 初期設定
                 cmd.Parameters.AddWithValue("@Harai", Harai)
                 cmd.Parameters.AddWithValue("@Nyugin", Nyugin)
                 cmd.Parameters.AddWithValue("@Biko", Biko)
+                MdbCmd.Dispose()
                 MdbCmd = cmd
 
                 Try
                     Dim row As Integer
                     row = MdbCmd.ExecuteNonQuery
 
-                    ' JJ counts only inserts that affect a row count other than one.
+                    ' JJ counts the inserts that fail or affect a row count other than one.
                     If row <> 1 Then
                         JJ = JJ + 1
                     End If
 
                 Catch ex As Exception
-
+                    JJ = JJ + 1
                 End Try
 
             End If
             line = sr.ReadLine
         End While
-        sr.Close()
+        End Using
 
         MdbCmd.Dispose()
         Close_Mdb()

@@ -90,6 +90,7 @@ Public Class メモ引用
                 memo(m) = w
             End If
         Loop
+        MdbReader.Close()
         MdbCmd.Dispose()
 
         ListBox1.Items.Add("＜＜＜＜＜以下　当日記帳分すべて＞＞＞＞＞")
@@ -101,7 +102,7 @@ Public Class メモ引用
             If w <> "" Then
                 i = 0
                 For k = 1 To m
-                    If w = memo(k) Then
+                    If UCase(Trim(w)) = UCase(Trim(memo(k))) Then
                         i = 1
                         Exit For
                     End If
@@ -125,7 +126,8 @@ Public Class メモ引用
 
     Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
         ' The chosen text goes to both the grid row and the memo screen before this form is
-        ' disposed.
+        ' disposed. The separator line, the no-memo notice and empty space are no memo.
+        If ListBox1.SelectedItem Is Nothing OrElse ListBox1.SelectedItem = "＜＜＜＜＜以下　当日記帳分すべて＞＞＞＞＞" OrElse ListBox1.SelectedItem = "メモ登録はありません" Then Exit Sub
         DGV1T.Rows(Dgv1Line).Item(6) = ListBox1.SelectedItem
         メモ.TextBox1.Text = ListBox1.SelectedItem
         Dispose()

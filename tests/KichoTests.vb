@@ -66,6 +66,8 @@ Public Class KichoTests
                    Assert.Equal(3, k.DataGrid0.VisibleRowCount)
                    k.TextBox1.Text = "zz" : Key(k.TextBox1, Keys.Z)
                    Assert.Equal(1, k.DataGrid0.VisibleRowCount)   ' only ついか
+                   k.TextBox1.Text = "kome" : Key(k.TextBox1, Keys.Enter) : Ui.Raise(k.TextBox4, "OnLostFocus", EventArgs.Empty)
+                   Assert.Empty(Application.OpenForms.OfType(Of 入力費目紐付)())   ' leaving the number box unused opens no registration
                    Entry(k, "kome", "100+20*3")
                    Assert.Equal("KOME品:160", Grid())
                    Assert.Equal("演算「１００＋２０＊３」", DGV1T.Rows(0)(6))
@@ -109,6 +111,9 @@ Public Class KichoTests
                    Assert.Equal("品0:1:現金支出の記帳 | 品1:2:振込支出の記帳", Rows("select himoku||':'||gaku||':'||kubun r from Kiroku"))
                    Assert.Equal("品2:3:収入の記帳 | 品3:4:繰入の記帳", Rows("select himoku||':'||gaku||':'||kubun r from Nyukin"))
                    Assert.Equal("品4:5", Rows("select himoku||':'||gaku r from Zandaka"))
+                   Key(k.Ent_Kichobi, Keys.Enter)                 ' the day again, with its balance: the database is left free
+                   Dim db As DAO.Database = New DAO.DBEngine().Workspaces(0).OpenDatabase(FolMdb)
+                   db.Execute("insert into Niishi values('2000/01/01','')") : db.Close()
                End Sub)
     End Sub
 
@@ -198,6 +203,7 @@ Public Class KichoTests
                    Entry(k, "b", "20") : Entry(k, "c", "3")
                    k.Button4.PerformClick()
                    c = Ui.Forms.中間集計
+                   Assert.True(c.DataGrid1.Bottom <= c.ClientSize.Height)   ' the grid scrolls within the window
                    Dim t As DataTable = CType(c.DataGrid1.DataSource, DataSet).Tables(0)
                    Assert.Equal("         123", t.Rows(0)(4))
                    c.Button3.PerformClick()
