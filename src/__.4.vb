@@ -142,6 +142,7 @@ Public Class 閲覧
             Else
                 MsgBox("正しい日付を指定してください  " & KitenBi.Text)
                 SwErr = True
+                WWD = Today
             End If
         End Try
         wdate = WWD
@@ -178,6 +179,7 @@ Public Class 閲覧
             Wq = Split(Now, " ")
             KitenBi.Text = Wq(0)
             WWD = KitenBi.Text
+            Wq = KitenBi.Text.Split("/")
         End If
         Wq(1) = Wq(1).Replace(" ", "")
         If Wq(1).Length = 1 Then
@@ -673,6 +675,8 @@ Public Class 閲覧
         Try
             MdbReader = MdbCmd.ExecuteReader()
         Catch ex As Exception
+            MsgBox("集計できませんでした　" & ex.Message)
+            Exit Sub
         End Try
         i = 0 : j = 0
         w1b = "" : w2b = "" : w3b = ""
@@ -1018,7 +1022,8 @@ Public Class 閲覧
                     Exit For
                 End If
             Next
-            Meisai_Himoku_Chu = DataGrid1.Item(myy, 1)
+            ' A click on a column header has row -1, which has no item.
+            If myy >= 0 Then Meisai_Himoku_Chu = DataGrid1.Item(myy, 1)
             If Meisai_Himoku_Chu = "当日残" Or Meisai_Himoku_Chu = "繰越" Then
                 MeisaiGyou = True
             End If
@@ -1092,6 +1097,7 @@ Public Class 閲覧
                     If Sw = "d" Then
                         Cur_Day = Hdr(myx - 2)
                         Me.Enabled = False : Me.Visible = False
+                        Swactivate = False
                         Reg_Opt(Reg_Current) = Sw & "@" & SwH & "@" & SwCtl & "@" & Shimekiribi & "@@@@"
                         Call Reg_Put()
                         Call Map_Kicho_Start()

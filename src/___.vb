@@ -172,6 +172,7 @@ Public Class グラフ
         ' Anything drawn through CreateGraphics is not repainted by the form. It disappears when
         ' the window is covered or refreshed, which is why the Activated, VisibleChanged and
         ' DragEnter handlers schedule a redraw.
+        If Gra IsNot Nothing Then Gra.Dispose()
         Gra = Me.CreateGraphics             'OK
         ' With 500 and 14 periods this gives CInt(35.71) = 36 pixels per period. Period 1 starts
         ' at x = 72.
@@ -439,8 +440,8 @@ Public Class グラフ
                     Grd1.Item(0, Jj).Style = Col11
                     Grd1.Item(1, Jj).Style = Col0
                 Case 12
-                    Col12.BackColor = Color.Yellow
-                    PCOL12 = New SolidBrush(Color.Yellow)
+                    Col12.BackColor = Color.Teal
+                    PCOL12 = New SolidBrush(Color.Teal)
                     Grd1.Item(0, Jj).Style = Col12
                     Grd1.Item(1, Jj).Style = Col0
                 Case 13
@@ -474,6 +475,8 @@ Public Class グラフ
     Private Sub Bou_Grap()
         Dim D2, D5 As Integer
 
+        ' With no positive total there is no scale to draw the bars against.
+        If MaxC = 0 Then Exit Sub
         For Jj = 1 To GrapDay
             ' Period Jj occupies x from Yoko*(Jj+1) to Yoko*(Jj+2). With Yoko = 36 and Jj = 1, the
             ' bar is 18 wide and starts at 81, centred in 72 to 108.
@@ -557,6 +560,7 @@ Public Class グラフ
             Gra.FillRectangle(PCOL0, D2 - 2, ImaTate - 2, 4, 4)
 
         Next
+        Rpen.Dispose()
 
     End Sub
 

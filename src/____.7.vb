@@ -213,12 +213,11 @@ Public Class 閲覧明細
     ''' has been built.
     ''' </summary>
     Private Sub Hyoji_Line()
-        ' A NULL in any of these fields cannot be assigned to a String and raises a conversion
-        ' error.
-        w1 = MdbReader("day")
-        w2 = MdbReader("himoku")
-        w3 = MdbReader("meisai")
-        w4 = MdbReader("gaku")
+        ' Each field is joined to "" so that a NULL reads as empty text.
+        w1 = MdbReader("day") & ""
+        w2 = MdbReader("himoku") & ""
+        w3 = MdbReader("meisai") & ""
+        w4 = MdbReader("gaku") & ""
         ' The amount gets thousands separators and is left-padded to 15 characters to right-align
         ' it, e.g. 1234567 becomes "1,234,567" after 6 spaces; zero formats as empty text, giving
         ' 15 spaces.
@@ -226,10 +225,10 @@ Public Class 閲覧明細
         ' Text longer than 15 characters would give Space a negative count, which raises an error.
         i = 15 - w4.Length
         w4 = Space(i) + w4
-        w5 = MdbReader("himokusho")
-        w6 = MdbReader("himokuchu")
-        w7 = MdbReader("himokudai")
-        w8 = MdbReader("memo")
+        w5 = MdbReader("himokusho") & ""
+        w6 = MdbReader("himokuchu") & ""
+        w7 = MdbReader("himokudai") & ""
+        w8 = MdbReader("memo") & ""
         DGVmeiT.Rows.Add(w1, w2, w3, w4, w5, w6, w7, w8)
     End Sub
 
@@ -278,7 +277,8 @@ Public Class 閲覧明細
             w2 = " and himokuchu='家計繰入'"
             Wform = "繰入"
         End If
-        jyoken.Text = "金額は" + Meisai_Gaku + "  品目/費目は" + Wform
+        ' Only the item part changes; the period text that Hyoji_Shori appended stays.
+        jyoken.Text = jyoken.Text.Replace("  品目/費目は" + Meisai_himoku, "  品目/費目は" + Wform)
 
         WSel = Taisho + w1 + w2 + w3
         MdbCmd = MdbCon.CreateCommand()

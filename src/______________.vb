@@ -41,8 +41,8 @@ Public Class 集計費目と締め日の設定と変更
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Val reads leading digits, so "15日" gives 15, while plain text gives 0 and is rejected.
+        ' The closing day is taken only once the item list is accepted below.
         If Val(TextBox2.Text) > 0 And Val(TextBox2.Text) < 32 Then
-            Shimekiribi = CInt(Val(TextBox2.Text))
         Else
             MsgBox("締切日は１～３１の間にしてください")
             Exit Sub
@@ -70,6 +70,7 @@ Public Class 集計費目と締め日の設定と変更
             Next
         Next
         If hantei = True Then Exit Sub
+        Shimekiribi = CInt(Val(TextBox2.Text))
 
         TextBox1.Text = ""
         For Saki = 0 To UBound(EdLine)

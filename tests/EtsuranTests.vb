@@ -133,6 +133,10 @@ Public Class EtsuranTests
                 Assert.Equal("5,000", Line(g, "生活費")(3))
                 f.MenuItem17.PerformClick()
                 Assert.Equal({"品目", "1,200"}, {Table(g).Columns(2).ColumnName, Line(g, "野菜")(3)})
+                ' A wrong date left in the box falls back to today.
+                f.KitenBi.Text = "2024/13/01"
+                f.MenuItem2.PerformClick()
+                Assert.Equal(Today.ToString("yyyy/MM/dd"), f.KitenBi.Text)
             End Sub)
     End Sub
 
@@ -163,7 +167,10 @@ Public Class EtsuranTests
     <Fact>
     Sub J38_ClickOnAnAmountListsExactlyTheRecordsBehindIt()
         Run(Sub()
+                ' A record with no small category and no memo (NULL) is listed too.
+                Sql("insert into Kiroku values(?,?,?,?,?,?,?,?,?)", "2024/05/01", "肉", "", 500, DBNull.Value, "食費", "生活費", DBNull.Value, Cash)
                 Dim f As 閲覧 = Etsuran("2024/05/10")
+                Assert.Equal("2024/05/01 肉 500", Drill("食費", 12))
                 Assert.Equal("2024/05/03 野菜 1,200", Drill("食費", 10))
                 Assert.Equal("2024/05/08 預金 10,000", Drill("支出計", 5))
                 Assert.Equal("2024/05/05 電気代 5,000", Drill("振込支払計", 8))
@@ -172,6 +179,20 @@ Public Class EtsuranTests
                 Assert.True(f.Visible)
                 f.MenuItem3.PerformClick()
                 Assert.Equal("2024/05/10 肉 800", Drill("食費", 3))
+                ' A left click on a period's header starts from that period.
+                Dim g As DataGrid = f.DataGrid1
+                Dim r As Rectangle = g.GetCellBounds(0, 4)
+                Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y - 5, 0))
+                Assert.Equal("2024/05/03", f.KitenBi.Text)
+                ' A right click on an item of the day view opens 記帳 on that day; back in 閲覧 its entries show.
+                f.MenuItem2.PerformClick()
+                Raise(f, "OnActivated", EventArgs.Empty)
+                r = g.GetCellBounds(Table(g).Rows.IndexOf(Table(g).Rows.Cast(Of DataRow).First(Function(x) CStr(x(1)).Trim() = "食費")), 4)
+                Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+                Rec("Kiroku", "2024/05/02", "肉", 700, "食料品", "食費", "生活費", Cash)
+                Ui.Forms.記帳.MenuItem3.PerformClick()
+                Raise(f, "OnActivated", EventArgs.Empty) ' as the window manager does with a window shown again
+                Assert.Equal({"2024/05/02", "700"}, {f.KitenBi.Text, Line(g, "食費")(3)})
             End Sub)
     End Sub
 
@@ -215,6 +236,17 @@ Public Class EtsuranTests
                 Assert.StartsWith(",収入計,支出計,現金支払計,振込支払計,現金収支 繰越", legend())
                 gr.MenuItem11.PerformClick()
                 Assert.StartsWith("（外枠）,収入 収入", legend())
+                ' Spending that nets to nothing in every period gives no scale for the bars.
+                Rec("Kiroku", "2024/03/02", "野菜", 100, "食料品", "食費", "生活費", Cash)
+                Rec("Kiroku", "2024/03/01", "野菜", -100, "食料品", "食費", "生活費", Cash)
+                Rec("Kiroku", "2024/03/02", "電気代", -100, "電気", "光熱費", "住居費", Bank)
+                Rec("Kiroku", "2024/03/01", "電気代", 100, "電気", "光熱費", "住居費", Bank)
+                gr.MenuItem1.PerformClick()
+                Enter(Ui.Forms.閲覧.KitenBi, "2024/03/02")
+                Ui.Forms.閲覧.MenuItem6.PerformClick()
+                Ui.Pump(100)
+                Ui.Forms.グラフ.MenuItem9.PerformClick()
+                Assert.Equal("", Ui.Forms.グラフ.M10.Text)
             End Sub)
     End Sub
 
