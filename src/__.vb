@@ -112,19 +112,21 @@ Public Class 日誌
             wq = w.Split(" ")
             Cur_Day = wq(0)
         End If
-        wq = Split(Cur_Day, "/")
-        StaYm = Format("####", wq(0)) & "/" & Format("##", wq(1))
+        wq = Split(CStr(MonthCalendar1.SelectionRange.Start), "/")
+        StaYm = Format(Val(wq(0)), "0000") & "/" & Format(Val(wq(1)), "00")
         DateSet()
     End Sub
     Private Sub DateSet()
         Dim w1 As String
         w1 = StaYm & "/%"
         MdbCmd = MdbCon.CreateCommand
-        MdbCmd.CommandText = "SELECT distinct day FROM Niishi " & _
+        MdbCmd.CommandText = "SELECT distinct day FROM Niishi where day like ? " & _
                              "UNION all select distinct day FROM Shiryo where day like ?"
+        MdbCmd.Parameters.AddWithValue("@day", w1)
         MdbCmd.Parameters.AddWithValue("@day", w1)
         MdbReader = MdbCmd.ExecuteReader()
         j = 0
+        DtAri = {}
         Do While MdbReader.Read()
             w1 = MdbReader("day")
             ReDim Preserve DtAri(j)
@@ -150,7 +152,7 @@ Public Class 日誌
         Dim wq() As String
         w = CStr(MonthCalendar1.SelectionRange.Start)
         wq = Split(w, "/")
-        w = Format("####", wq(0)) & "/" & Format("##", wq(1))
+        w = Format(Val(wq(0)), "0000") & "/" & Format(Val(wq(1)), "00")
         ' StaYm is built the same way here, in First_Pro and in Seni_Check, so this string
         ' comparison detects a month change.
         If w = StaYm Then Exit Sub
@@ -205,7 +207,6 @@ Public Class 日誌
         If j < 1 Then
             If 0 < Tenp_Honbun.Length Or ComboBox1.Items.Count <> 0 Then
                 w = Tenp_Honbun
-                w = Tenp_Honbun.Replace("'", "’")
                 ww = "?,?"
                 MdbCmd = New OleDb.OleDbCommand("insert into Niishi values(" & ww & ")", MdbCon)
                 MdbCmd.Parameters.AddWithValue("@day", Cur_Day)
@@ -230,8 +231,8 @@ Public Class 日誌
 
         ' OK
         MdbCmd.Dispose()
-        wq = Split(Cur_Day, "/")
-        StaYm = Format("####", wq(0)) & "/" & Format("##", wq(1))
+        wq = Split(CStr(MonthCalendar1.SelectionRange.Start), "/")
+        StaYm = Format(Val(wq(0)), "0000") & "/" & Format(Val(wq(1)), "00")
         DateSet()
         ' Clearing this lets the next Activated reload the screen after returning from another
         ' form.

@@ -16,6 +16,7 @@ Public Class 添付ファイル
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim DataF As String, ans%
 
+        If TextBox2.Text = "" Then Exit Sub     ' ファイル未選択
         b = TextBox2.Text
         wq = b.Split("\"c, "/"c)
         b = wq(UBound(wq) )
@@ -86,8 +87,9 @@ Public Class 添付ファイル
 
         a = InputBox("名前に数字の付加番をつけてください　変更無しは取込みを中止します", "名前変更", w(0))
 
-        ' An unchanged name sets SwNameOk, and the caller then leaves without copying.
-        If a = w(0) Then
+        ' An unchanged name, or Cancel (an empty name), sets SwNameOk, and the caller then leaves
+        ' without copying.
+        If a = w(0) Or a = "" Then
             SwNameOk = True
             Exit Sub
         End If
@@ -102,6 +104,7 @@ Public Class 添付ファイル
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If TextBox2.Text = "" Then Exit Sub     ' ファイル未選択
         a = TextBox2.Text
         FullPath = a
         wq = a.Split("\"c, "/"c)
@@ -132,6 +135,7 @@ Public Class 添付ファイル
             MdbCmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("添付資料情報 Insert Error = Tbl=Shiryo Data=" + ww, MsgBoxStyle.OkOnly)
+            Exit Sub
         End Try
 
         ww = "めも「" + TextBox1.Text + "」　ファイル名「" + SHiryoNm + "」"

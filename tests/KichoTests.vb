@@ -320,6 +320,12 @@ Public Class KichoTests
                    PickDay(n, CDate(today))
                    Assert.Equal("晴れ", n.TextBox1.Text)
                    Assert.Equal("2024/01/15:雨 | " & today & ":晴れ", Rows("select day||':'||honbun r from Niishi order by day"))
+                   Sql("insert into Shiryo values(?,?,?,?)", "2024/02/20", "http://example.com", "", "URL")
+                   For Each m As Date In {#2/10/2024#, #3/10/2024#} ' the calendar's arrows move its selection to another month
+                       n.MonthCalendar1.SetDate(m)
+                       Ui.Raise(n.MonthCalendar1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                       Assert.Equal(If(m.Month = 2, {#2/20/2024#}, New Date() {}), n.MonthCalendar1.AnnuallyBoldedDates)
+                   Next
                End Sub)
     End Sub
 
@@ -336,6 +342,12 @@ Public Class KichoTests
                        a.TextBox2.Text = f : a.TextBox1.Text = If(copy, "写し", "リンク")
                        If copy Then a.Button1.PerformClick() Else a.Button2.PerformClick()
                    Next
+                   n.Button4.PerformClick()
+                   Dim c As 添付ファイル = Ui.Forms.添付ファイル
+                   c.TextBox2.Text = "" : c.Button1.PerformClick()                          ' the file dialog was cancelled
+                   c.TextBox2.Text = f : Ui.Answer(MsgBoxResult.No, "") : c.Button1.PerformClick() ' the new name is cancelled
+                   c.TextBox2.Text = "" : c.Button2.PerformClick()
+                   c.Dispose()
                    Dim kept As String = dev & "K2Kakeibo/Shiryo/" & Cur_Day.Replace("/", "") & "note.txt"
                    Assert.True(File.Exists(kept))
                    Assert.Equal("note.txt:写し | note.txt:リンク", Rows("select shiryoFileNm||':'||memo r from Shiryo"))
