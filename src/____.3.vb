@@ -227,7 +227,7 @@ Public Class 予算設定
             DataGrid1.SetDataBinding(DGV201D, "tbl201")
 
         Catch ex As Exception
-
+            MsgBox("予算の表示エラー ===" & ex.Message)
         End Try
 
 
@@ -400,9 +400,10 @@ Public Class 予算設定
                 MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
             Else
                 If Shou(ii) = "" Then
-                    w = " and himokusho=? and himokuchu=?"
+                    w = " and himokusho=? and himokuchu=? and himokudai=?"
                     MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
                     MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
+                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
                 Else
                     w = " and himokusho=? and himokuchu=? and himokudai=?"
                     MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
@@ -427,9 +428,10 @@ Public Class 予算設定
                 MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
             Else
                 If Shou(ii) = "" Then
-                    w = " and himokusho=? and himokuchu=?"
+                    w = " and himokusho=? and himokuchu=? and himokudai=?"
                     MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
                     MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
+                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
                 Else
                     w = " and himokusho=? and himokuchu=? and himokudai=?"
                     MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
@@ -515,7 +517,6 @@ Public Class 予算設定
 
     Private Sub DataGrid1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid1.KeyUp
 
-        MsgBox(DataGrid1.CurrentCell.RowNumber & "##" & DataGrid1.CurrentCell.ColumnNumber)
         SwYosanKicho = True
     End Sub
 
@@ -564,8 +565,8 @@ Public Class 予算設定
     Private Sub Last_Check()
         rcd = 1
         If SwYosanKicho = True Then
-            ' MsgBox returns 6 for Yes and 2 for Cancel. Cancel keeps the edited flag, and callers
-            ' stay on this screen.
+            ' MsgBox returns 6 for Yes and 2 for Cancel. Cancel, or a save that fails, keeps the
+            ' edited flag, and callers stay on this screen.
             rcd = CInt(MsgBox("記入した予算を記録しますか?", MsgBoxStyle.YesNoCancel))
             If rcd = 6 Then Update_Yosan()
             If rcd <> 2 Then SwYosanKicho = False
@@ -574,14 +575,14 @@ Public Class 予算設定
     End Sub
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         Sw_Active_map = False
+        Last_Check() : If rcd = 2 Then Return
         Me.Visible = False
         Me.Enabled = False
-        Last_Check()
         Map_yosan_Taihi_Start()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Update_Yosan() : SwYosanKicho = False
+        SwYosanKicho = False : Update_Yosan()
     End Sub
 
     Private Sub Update_Yosan()
@@ -591,13 +592,14 @@ Public Class 予算設定
         ww = setteiym.Text.Substring(0, 4)
         If Rc <> RcdOK Then
         End If
-        ' Deletes the year row and month rows for every category, not only those in the grid. Rows
-        ' for category levels hidden by SwKubun are gone after saving.
-        MdbCmd = New OleDbCommand("delete from Yosan where day=?", MdbCon)
+        ' Deletes the year row and month rows of the category levels shown in the grid; rows of the
+        ' levels hidden by SwKubun stay.
+        w = If(SwKubun = "d", " and himokuchu=''", If(SwKubun = "c", " and himokusho=''", ""))
+        MdbCmd = New OleDbCommand("delete from Yosan where day=?" & w, MdbCon)
         MdbCmd.Parameters.AddWithValue("@day", ww)
         Rc = MdbCmd.ExecuteNonQuery()
         ww = setteiym.Text & "%"
-        MdbCmd = New OleDbCommand("delete from Yosan where day like ?", MdbCon)
+        MdbCmd = New OleDbCommand("delete from Yosan where day like ?" & w, MdbCon)
         MdbCmd.Parameters.AddWithValue("@day", ww)
         Rc = MdbCmd.ExecuteNonQuery()
         If Rc <> RcdOK Then
@@ -662,6 +664,9 @@ Public Class 予算設定
 
                     Catch ex As Exception
                         Rc = 99
+                        ' A failed save keeps the edited flag and answers as Cancel does, so callers stay.
+                        MsgBox("予算の記録エラー ===" & w1 & " " & w2 & " " & ex.Message)
+                        SwYosanKicho = True : rcd = 2
                     End Try
                 End If
             Next

@@ -255,6 +255,35 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
+    Sub J41_BudgetsKeptApartByCategoryAndLevelAndEditsKeptOnCancelOrFailure()
+        Run(Sub()
+                Sql("insert into GenkinHimoku values('修理','修理','食費','住居費')")
+                Sql("insert into Yosan values('2024/05','住居費食費','番号',7000,'','食費','住居費','',''),('2024','生活費食費食料品','番号',9000,'食料品','食費','生活費','','')")
+                Ui.Forms.開始.MenuItem16.PerformClick()
+                Ui.Pump()
+                Dim y As 予算設定 = Ui.Forms.予算設定
+                Enter(y.setteiym, "2024/05")
+                ' 生活費/食費 does not take the budget of 住居費/食費; a small category's budget outlives a save in the 中区分 view.
+                Assert.Equal({"7,000", ""}, {Line(y.DataGrid1, "住居費", 2)(4), Line(y.DataGrid1, "生活費", 1)(4)})
+                y.Button1.PerformClick()
+                Assert.Equal("2024/05|7000;2024|9000;", Sql("select day, gaku from Yosan order by gaku"))
+                ' A key in the grid shows nothing; Cancel at the save prompt stays on the screen.
+                Raise(y.DataGrid1, "OnKeyUp", New KeyEventArgs(Keys.Right))
+                Assert.DoesNotContain(Ui.Shown, Function(s) s.Contains("##"))
+                Ui.Answer(MsgBoxResult.Cancel)
+                y.MenuItem1.PerformClick()
+                Assert.True(y.Visible)
+                ' A save that fails says so and keeps the edits to be saved.
+                Sql("create trigger Full before insert on Yosan begin select raise(abort, 'disk full'); end")
+                y.Button1.PerformClick()
+                Assert.Contains(Ui.Shown, Function(s) s.Contains("disk full"))
+                Ui.Answer(MsgBoxResult.Cancel)
+                y.MenuItem3.PerformClick()
+                Assert.True(y.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub J42_BudgetVersusActualByDayMonthYearAndLevel()
         Run(Sub()
                 For Each b As Object() In {New Object() {"2024/05", "住居費光熱費", 5000, "", "光熱費", "住居費"},
