@@ -91,7 +91,7 @@ Public Class LoginTests
                    Sw_FirstUse = False ' as at a new start
                    Ui.Forms.LoginForm1.Show()
                    Ui.Forms.LoginForm1.Activate() ' as Application.Run does with its main form
-                   Ui.PumpUntil(Function() Form.ActiveForm Is Ui.Forms.開始)
+                   Ui.PumpUntil(Function() Form.ActiveForm Is Ui.Forms.開始 AndAlso Ui.ScreenRoom(Ui.Forms.LoginForm1).IsEmpty)
                    Assert.True(Ui.Forms.開始.Visible)
                    Assert.Equal(Size.Empty, Ui.ScreenRoom(Ui.Forms.LoginForm1)) ' the sign-in window takes no room on the screen
                    Assert.Equal(dev & "K2Kakeibo", Ui.Forms.開始.Label5.Text)
