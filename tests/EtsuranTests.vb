@@ -1,4 +1,4 @@
-' Browsing, graphs and budgets (J37-J42) on a ledger of several days, months and categories.
+' Browsing, graphs and budgets on a ledger of several days, months and categories.
 Imports Mono.Data.Sqlite
 
 Public Class EtsuranTests
@@ -106,7 +106,7 @@ Public Class EtsuranTests
     End Function
 
     <Fact>
-    Sub J37_OverviewByDayWeekMonthYearAndLevelWithCashBalance()
+    Sub OverviewByDayWeekMonthYearAndLevelWithCashBalance()
         Run(Sub()
                 Dim f As 閲覧 = Etsuran("2024/05/10")
                 Dim g As DataGrid = f.DataGrid1
@@ -165,7 +165,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J38_ClickOnAnAmountListsExactlyTheRecordsBehindIt()
+    Sub ClickOnAnAmountListsExactlyTheRecordsBehindIt()
         Run(Sub()
                 ' A record with no small category and no memo (NULL) is listed too.
                 Sql("insert into Kiroku values(?,?,?,?,?,?,?,?,?)", "2024/05/01", "肉", "", 500, DBNull.Value, "食費", "生活費", DBNull.Value, Cash)
@@ -197,7 +197,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J39_ExcludedItemsAndClosingDaySetAndSwitched()
+    Sub ExcludedItemsAndClosingDaySetAndSwitched()
         Run(Sub()
                 Dim f As 閲覧 = Etsuran("2024/05/10")
                 f.MenuItem4.PerformClick()
@@ -223,7 +223,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J40_GraphsOfTheLastOverview()
+    Sub GraphsOfTheLastOverview()
         Run(Sub()
                 Etsuran("2024/05/10").MenuItem6.PerformClick()
                 Ui.Pump(100)
@@ -251,7 +251,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J41_BudgetsOfAMonthSavedShownAgainCopiedWithActuals()
+    Sub BudgetsOfAMonthSavedShownAgainCopiedWithActuals()
         Run(Sub()
                 Ui.Forms.開始.MenuItem16.PerformClick()
                 Ui.Pump()
@@ -287,7 +287,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J41_BudgetsKeptApartByCategoryAndLevelAndEditsKeptOnCancelOrFailure()
+    Sub BudgetsKeptApartByCategoryAndLevelAndEditsKeptOnCancelOrFailure()
         Run(Sub()
                 Sql("insert into GenkinHimoku values('修理','修理','食費','住居費')")
                 Sql("insert into Yosan values('2024/05','住居費食費','番号',7000,'','食費','住居費','',''),('2024','生活費食費食料品','番号',9000,'食料品','食費','生活費','','')")
@@ -316,7 +316,7 @@ Public Class EtsuranTests
     End Sub
 
     <Fact>
-    Sub J42_BudgetVersusActualByDayMonthYearAndLevel()
+    Sub BudgetVersusActualByDayMonthYearAndLevel()
         Run(Sub()
                 For Each b As Object() In {New Object() {"2024/05", "住居費光熱費", 5000, "", "光熱費", "住居費"},
                                            New Object() {"2024/05/00", "生活費食費", 1000, "", "食費", "生活費"},

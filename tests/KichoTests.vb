@@ -1,4 +1,4 @@
-' 記帳 (bookkeeping), items and conversions, and 日誌 (diary): J18-J21, J23-J25, J28-J34, through the
+' 記帳 (bookkeeping), items and conversions, and 日誌 (diary), through the
 ' program's forms as a user drives them, checked in the grids, the globals and the database.
 
 Public Class KichoTests
@@ -58,7 +58,7 @@ Public Class KichoTests
     End Function
 
     <Fact>
-    Sub J18_J20_J21_LedgerOfTodayPickAndEnterWithAnExpression()
+    Sub LedgerOfTodayPickAndEnterWithAnExpression()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("pan", "kome")
                    Assert.Equal(Cur_Day, k.Ent_Kichobi.Text)
@@ -83,7 +83,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J21_UnknownItemOpensRegistrationFilledIn()
+    Sub UnknownItemOpensRegistrationFilledIn()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho()
                    Sql("insert into GenkinHenkan values(?,?,?)", "kome", "コメ", "米")
@@ -96,7 +96,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J19_EachEntryKindIsSavedInItsTable()
+    Sub EachEntryKindIsSavedInItsTable()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho()
                    For n As Integer = 0 To 4 : Item("x" & n, "品" & n, , n) : Next
@@ -118,7 +118,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J23_J24_SaveReloadDateChangeMoveAndLeave()
+    Sub SaveReloadDateChangeMoveAndLeave()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a", "b")
                    Dim today As String = Cur_Day
@@ -150,7 +150,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J24_DayFromTheCalendarSavesTheEntriesUnderTheirOwnDay()
+    Sub DayFromTheCalendarSavesTheEntriesUnderTheirOwnDay()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a")
                    Dim today As String = Cur_Day
@@ -170,7 +170,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J25_UndoTheLastEntryAllEntriesAndOneRow()
+    Sub UndoTheLastEntryAllEntriesAndOneRow()
         Ui.Run(Sub()
                    Dim names As String() = Enumerable.Range(1, 30).Select(Function(n) "i" & n.ToString("00")).ToArray()
                    Dim k As 記帳 = Kicho(names)
@@ -191,7 +191,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J28_InterimTotalsByLevel()
+    Sub InterimTotalsByLevel()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a")
                    Entry(k, "a", "100")
@@ -214,7 +214,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J29_RightClickDeletesAConversion()
+    Sub RightClickDeletesAConversion()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a", "b")
                    Ui.Answer(MsgBoxResult.Ok)
@@ -225,7 +225,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J30_RegisterAConversionAndItsItemWithRomajiFromTheReading()
+    Sub RegisterAConversionAndItsItemWithRomajiFromTheReading()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("pan")
                    KanjiRomajiFirst()
@@ -254,7 +254,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J31_BulkDeleteAndOrphanLists()
+    Sub BulkDeleteAndOrphanLists()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("a", "b", "c")
                    Sql("insert into GenkinHenkan values(?,?,?)", "d", "ディ", "D品")
@@ -278,7 +278,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J32_MergeAnItemInPastData()
+    Sub MergeAnItemInPastData()
         Ui.Run(Sub()
                    Dim k As 記帳 = Kicho("mizu")
                    Sql("insert into GenkinHimoku values(?,?,?,?)", "ミネラル", "飲料", "食費", "生活費")
@@ -323,7 +323,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J33_DiaryTextIsKeptPerDayAndItsDaysAreBold()
+    Sub DiaryTextIsKeptPerDayAndItsDaysAreBold()
         Ui.Run(Sub()
                    Dim n As 日誌 = Diary()
                    Dim today As String = Cur_Day
@@ -347,7 +347,7 @@ Public Class KichoTests
     End Sub
 
     <Fact>
-    Sub J34_AttachByCopyAndByLinkThenOpenAndDelete()
+    Sub AttachByCopyAndByLinkThenOpenAndDelete()
         Ui.Run(Sub()
                    Dim n As 日誌 = Diary()
                    Dim dev As String = Reg_Dev
