@@ -450,7 +450,7 @@ Module KanjiRomajiHenkan
         flg = False
         Do While flg = False
             r = ""
-            ' m starts at 0 as a Short default and counts passes for the cap above.
+            ' m starts at 0 as a Short default and counts passes for the cap below.
             m += 1
 
             ' Each pattern replaces only its first occurrence per pass, so the outer loop repeats

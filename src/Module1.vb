@@ -698,21 +698,19 @@ Module Module1
         If Buf.Split("@")(0) = Old_Version_No Then Buf2 = Old_Version_No
         Select Case Buf2
             Case Old_Version_No
-                Dim fields() As String = Buf.Split("@")
-                Dim fields2() As String = Buf.Split("@")
                 Buf = GetSetting(Reg_Appl, Reg_Key, "Device", "None")
-                Dim fields3() As String = Buf.Split("@")
-                If UBound(fields3) > 0 Then
-                    Reg_Dev = fields3(0)
-                    BackUp_Dev = fields3(1)
-                    If UBound(fields3) > 1 Then
-                        Sw = fields3(2)
-                        SwH = fields3(3)
-                        SwCtl = fields3(4)
+                Dim fields() As String = Buf.Split("@")
+                If UBound(fields) > 0 Then
+                    Reg_Dev = fields(0)
+                    BackUp_Dev = fields(1)
+                    If UBound(fields) > 1 Then
+                        Sw = fields(2)
+                        SwH = fields(3)
+                        SwCtl = fields(4)
                         If SwCtl = "yobi1" Then
                             SwCtl = "chu"
                         End If
-                        Shimekiribi = Val(fields3(3))
+                        Shimekiribi = Val(fields(3))
                     End If
                 Else
                     Reg_Dev = Buf
@@ -826,7 +824,6 @@ Module Module1
         Dim ii As Integer
         Dim fSw As Boolean
         Dim Buf2a, Buf3a, Buf4a As String
-        Dim nRecordsA As Integer
 
         If Zan_Keisanbi < Zan_Chokkinbi Then
 
@@ -901,7 +898,7 @@ Module Module1
 
         Dim Max As Integer = 1
         Dim Dir_kekka(Max) As String
-        Dim Term(), SubDir, Sour1, Buf, fromDir, toDir As String
+        Dim SubDir, Sour1, Buf, fromDir, toDir As String
 
         Dir_kekka(Max) = BkupFrom
         For i = 1 To Max
@@ -927,7 +924,6 @@ Module Module1
 
         For i = 1 To Max
             fromDir = Dir_kekka(i)
-            Term = fromDir.Split(":")
             toDir = BkupTo & Mid(fromDir, Len(Reg_Dev))
 
             If Not System.IO.Directory.Exists(toDir) Then
@@ -937,7 +933,6 @@ Module Module1
             End If
             For Each Sour1 In System.IO.Directory.GetFiles(fromDir)
                 Buf = Sour1
-                Term = Buf.Split(":")
                 Buf1 = BkupTo & Mid(Buf, Len(Reg_Dev))
                 If Not System.IO.File.Exists(Buf1) Then
                     System.IO.File.Copy(Buf, Buf1, False)
@@ -974,7 +969,7 @@ Module Module1
 
         Dim Max As Integer = 1
         Dim Dir_kekka(Max) As String
-        Dim Buf1, Buf2, Buf3, Buf4, Term(), SubDir, Sour1, Buf, fromDir, toDir As String
+        Dim Buf1, Buf2, Buf3, Buf4, SubDir, Sour1, Buf, fromDir, toDir As String
 
         Dir_kekka(Max) = BkupFrom
 
@@ -992,7 +987,6 @@ Module Module1
         Close_Mdb()
         For i = 1 To Max
             fromDir = Dir_kekka(i)
-            Term = fromDir.Split(":")
             toDir = BkupTo & Mid(fromDir, Len(Reg_Dev))
             If Not System.IO.Directory.Exists(toDir) Then
                 System.IO.Directory.CreateDirectory(toDir)
@@ -1001,7 +995,6 @@ Module Module1
             End If
             For Each Sour1 In System.IO.Directory.GetFiles(fromDir)
                 Buf = Sour1
-                Term = Buf.Split(":")
                 Buf1 = BkupTo & Mid(Buf, Len(Reg_Dev))
                 If Not System.IO.File.Exists(Buf1) Then
                     System.IO.File.Copy(Buf, Buf1, False)

@@ -14,7 +14,7 @@ Public Class 利用者登録
     Private Tbl6style1 As DataGridTableStyle
     Private CSC(10) As DataGridColumnStyle
     Private Sub 利用者登録_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim iName, iAlias, iPswd, iPswd2, iTitle As Object
+        Dim iName, iAlias, iTitle As Object
         'Create New DataSet, DataTable, DataViews(after InitializeForm and create columns) ----------
         SwMod = False '変更チェックＳｗ
         DataGrid1.RowHeaderWidth = 20
@@ -69,14 +69,6 @@ Public Class 利用者登録
             iName = Reg_Name(i)
             iAlias = Reg_Alias(i)
             iTitle = Reg_Title(i)
-            iPswd = Reg_Pswd(i)
-            If iPswd = "" Then
-                iPswd = ""
-            End If
-            iPswd2 = Reg_Pswd(i)
-            If iPswd2 = "" Then
-                iPswd2 = ""
-            End If
 
             DGV601T.Rows.Add(iName, iAlias, iTitle)
         Next i
@@ -119,8 +111,8 @@ Public Class 利用者登録
         JJ = 0
 
         For DGV = 0 To DGV601T.Rows.Count - 1
-            tmpName = CStr(CType(DGV601T.Rows(DGV)(0), String))
-            T = CStr(CType(DGV601T.Rows(DGV)(1), String))
+            tmpName = CStr(DGV601T.Rows(DGV)(0))
+            T = CStr(DGV601T.Rows(DGV)(1))
             ' Stops at the first row whose ID and nickname are both empty. Later rows are never
             ' saved, so a gap left in the grid drops every row below it.
             If tmpName = "" And T = "" Then
@@ -165,7 +157,7 @@ Public Class 利用者登録
 
                 ' Blank rows never match, because tmpName is non-empty at this point.
                 For tmp = 0 To DGV601T.Rows.Count - 1
-                    T = CStr(CType(DGV601T.Rows(tmp)(0), String))
+                    T = CStr(DGV601T.Rows(tmp)(0))
                     If tmpName = T AndAlso DGV <> tmp Then
                         'ID check error-------------------
                         MsgBox("同じIDは登録できません")
@@ -176,7 +168,7 @@ Public Class 利用者登録
 
                 'Title 設定----------------------------------------
                 '
-                T = CStr(CType(DGV601T.Rows(DGV)(2), String))
+                T = CStr(DGV601T.Rows(DGV)(2))
                 If T = "" Then
                     DGV601T.Rows(DGV)(2) = My_Title
                 End If
