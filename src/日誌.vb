@@ -188,7 +188,6 @@ Public Class 日誌
     ''' </summary>
     Private Sub Seni_Check()
         Dim Tenp_Honbun As String
-        Dim w As String
         Dim iStu As String()
         ' 日記本文のみ 追加　消去　更新
         Open_Mdb()
@@ -206,11 +205,10 @@ Public Class 日誌
         MdbCmd.Dispose()
         If j < 1 Then
             If 0 < Tenp_Honbun.Length Or ComboBox1.Items.Count <> 0 Then
-                w = Tenp_Honbun
                 ww = "?,?"
                 MdbCmd = New OleDb.OleDbCommand("insert into Niishi values(" & ww & ")", MdbCon)
                 MdbCmd.Parameters.AddWithValue("@day", Cur_Day)
-                MdbCmd.Parameters.AddWithValue("@honbun", w)
+                MdbCmd.Parameters.AddWithValue("@honbun", Tenp_Honbun)
                 MdbCmd.ExecuteNonQuery()
             End If
         Else
@@ -289,8 +287,7 @@ Public Class 日誌
             w = Tenp_Nm
         End If
         i = MsgBox(w & " 削除しますか", MsgBoxStyle.OkCancel)
-        ' MsgBox returns 1 for OK.
-        If i <> 1 Then Exit Sub  ' ＯKだったら
+        If i <> MsgBoxResult.Ok Then Exit Sub  ' ＯKだったら
         ' Shiryo フォルダの中のファイルの時削除
         i = Tenp_Nm.IndexOf("\Shiryo\")
         ' Only files whose path contains \Shiryo\ after the first character are removed from disk.

@@ -395,7 +395,7 @@ Public Class 記帳
     End Sub
     Private Sub Tojitsu_Kicho()   '4.7.4 Keisan_Callと切り分け
         Dim Buf As String
-        Dim Req_Kana, Req_Himoku, Req_Syou, Req_Chu, Req_Dai, Hoge As String
+        Dim Req_Kingaku, Req_Himoku, Req_Syou, Req_Chu, Req_Dai, Kichozumi As String
         Dim kingaku As Long
         Dim iHimoku As Integer
         Dim Hokan As String
@@ -466,11 +466,11 @@ Public Class 記帳
         Do While MdbReader.Read
             j = j + 1
             i = 1
-            ' Req_Kana is 16 spaces plus the formatted amount, and only its last 12 characters are
+            ' Req_Kingaku is 16 spaces plus the formatted amount, and only its last 12 characters are
             ' stored, so amounts sit right-aligned. For example, 1234 becomes "1,234", is padded
             ' to 21 characters, and is cut to 7 spaces plus "1,234". A 7-digit amount is at most 9
             ' characters with commas, so it always fits.
-            Req_Kana = Space(16) & Format(kingaku, "###,###,###")   '４．1．26
+            Req_Kingaku = Space(16) & Format(kingaku, "###,###,###")   '４．1．26
             Req_Syou = CStr(MdbReader("himokuShou"))
             Req_Chu = CStr(MdbReader("himokuChu"))
             Req_Dai = CStr(MdbReader("himokuDai"))
@@ -478,9 +478,9 @@ Public Class 記帳
             '3.11.12
             Buf = KanaSel + Req_Himoku
             For iHimoku = 0 To DGV1T.Rows.Count - 1
-                Hoge = CStr(DGV1T.Rows(iHimoku).Item(0))
-                Hoge = Hoge & DGV1T.Rows(iHimoku).Item(1)
-                If Buf = Hoge Then
+                Kichozumi = CStr(DGV1T.Rows(iHimoku).Item(0))
+                Kichozumi = Kichozumi & DGV1T.Rows(iHimoku).Item(1)
+                If Buf = Kichozumi Then
                     MsgBox("品目" & Buf & "は記帳済みです")
                     MdbReader.Close()
                     Exit Sub
@@ -504,7 +504,7 @@ Public Class 記帳
             End If
             Hokan_Keisan = StrConv(Hokan, VbStrConv.Wide)  '4.7.2
 
-            DGV1T.Rows.Add(KanaSel, Req_Himoku, Req_Kana.Substring(Len(Req_Kana) - 12, 12), Req_Syou, Req_Chu, Req_Dai, Hokan_Keisan, Sw_KichoPro(ProNo))
+            DGV1T.Rows.Add(KanaSel, Req_Himoku, Req_Kingaku.Substring(Len(Req_Kingaku) - 12, 12), Req_Syou, Req_Chu, Req_Dai, Hokan_Keisan, Sw_KichoPro(ProNo))
 
             ' Only the first matching item row is used.
             Exit Do
@@ -696,7 +696,7 @@ Public Class 記帳
 
     Private Sub MenuItem3_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem3.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         Me.Enabled = False   '4.4.1
@@ -706,7 +706,7 @@ Public Class 記帳
 
     Private Sub MenuItem4_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem4.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         ' The connection is closed before the program ends.
@@ -721,16 +721,15 @@ Public Class 記帳
         rcd = 1
         If SwKicho = True Then '記帳をして記帳実行していない時の処理
             rcd = MsgBox("記帳したデータを記録しますか?", MsgBoxStyle.YesNoCancel)
-            ' rcd holds the MsgBox result: 6 is Yes, 7 is No and 2 is Cancel. Callers leave only
-            ' on 2. No drops the unsaved flag without saving, and the default 1 means no prompt
-            ' was shown.
-            If rcd = 6 Then
+            ' Callers leave only on Cancel. No drops the unsaved flag without saving, and the
+            ' default 1 means no prompt was shown.
+            If rcd = MsgBoxResult.Yes Then
                 Kicho_Shori()
                 DGV1T.Clear()
                 DGV1D.Clear()
                 Cur_Day = Trim(Ent_Kichobi.Text)
             End If
-            If rcd <> 2 Then
+            If rcd <> MsgBoxResult.Cancel Then
                 SwKicho = False
             End If
         End If
@@ -738,7 +737,7 @@ Public Class 記帳
 
     Private Sub MenuItem2_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem2.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         Me.Visible = False   '4.4.1
@@ -764,7 +763,7 @@ Public Class 記帳
 
     Private Sub MenuItem6_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem6.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         Me.Visible = False
@@ -886,7 +885,7 @@ Public Class 記帳
 
     Private Sub MenuItem18_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem18.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         Me.Visible = False   '4.4.1
@@ -896,7 +895,7 @@ Public Class 記帳
 
     Private Sub MenuItem19_Click(ByVal Myobj As Object, ByVal e As EventArgs) Handles MenuItem19.Click
         Last_Check()
-        If rcd = 2 Then
+        If rcd = MsgBoxResult.Cancel Then
             Exit Sub
         End If
         Me.Visible = False   '4.4.1
@@ -1101,8 +1100,7 @@ Public Class 記帳
             DataGrid1.SelectionBackColor = System.Drawing.Color.Blue
             Dim Req_KetteiNi As Integer
             Req_KetteiNi = MsgBox(DGV1T.Rows.Item(line).Item(0) & " " & DGV1T.Rows.Item(line).Item(1) & " を削除しますか　？", MsgBoxStyle.OkCancel)
-            ' A value of 1 is OK.
-            If Req_KetteiNi = 1 Then
+            If Req_KetteiNi = MsgBoxResult.Ok Then
                 DGV1T.Rows.Item(line).Delete()
                 SwKicho = True
             End If
@@ -1145,8 +1143,8 @@ Public Class 記帳
         If Zan_Chokkinbi = "" Then
             Saishin_Zan_Get()
         End If
-        Dim Thismonth As String = DateAdd(DateInterval.Day, -60.0, Now())
-        Dim StrArr() As String = Thismonth.Split(" ")
+        Dim Kijunbi As String = DateAdd(DateInterval.Day, -60.0, Now())
+        Dim StrArr() As String = Kijunbi.Split(" ")
         ' The dates are compared as strings. This orders them correctly only when both are in the
         ' same zero-padded yyyy/mm/dd form.
         If StrArr(0) > Zan_Chokkinbi Then

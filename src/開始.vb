@@ -172,7 +172,7 @@ Public Class 開始
             ' PictW is empty while no picture of haikei has been shown: there is nothing to delete.
             If (responce = MsgBoxResult.Yes) And PictW <> "" Then
                 ' The deleted path stays in haikei_pic until Map_start runs again. Loading it then
-                ' throws, and the Catch below absorbs it.
+                ' throws, and the Catch in Timer1_Tick absorbs it.
                 File.Delete(PictW)
             End If
             Timer1.Enabled = True
@@ -270,8 +270,7 @@ Public Class 開始
 
     Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Dim nama As Integer = MsgBox("利用環境を初期値化します。初期値化すると利用者や装置の登録を消去して再設定する必要があります。良いですか　? ", MsgBoxStyle.YesNo)
-        ' 6 is MsgBoxResult.Yes.
-        If nama = 6 Then
+        If nama = MsgBoxResult.Yes Then
             DeleteSetting(Reg_Appl)
             MsgBox("初期値化が終わりました。いったん終わりますので、再度起動してください")
             ' The app exits because the in-memory settings still hold the erased registration.
