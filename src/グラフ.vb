@@ -101,7 +101,7 @@ Public Class グラフ
     Private Sub Draw_Map()
         Dim D1, D2, D3, D4, Num_J, BG_Str As Integer
         Dim HDT As DataTable
-        Dim AGrey() As String
+        Dim Midashi() As String
         Dim BTitle As String
         Dim D7 As String
         Dim SplitM() As String
@@ -258,7 +258,7 @@ Public Class グラフ
             End Select
         Next
 
-        ReDim AGrey(15)
+        ReDim Midashi(15)
         ' Headers are always built for 14 periods, whatever GrapDay is. Hdr(1) to Hdr(14) must
         ' each hold "/"-separated parts.
         For i = 1 To 14
@@ -266,15 +266,15 @@ Public Class グラフ
             SplitM = BTitle.Split("/"c)         '--年月日に分解
             ' "d" and "w" need at least three parts. "m" needs two, and part 0 must be at least 4
             ' characters long for Substring(2, 2).
-            Select Case SW
+            Select Case Sw
                 Case "d"
-                    AGrey(i) = SplitM(1) & "/" & SplitM(2)
+                    Midashi(i) = SplitM(1) & "/" & SplitM(2)
                 Case "w"
-                    AGrey(i) = SplitM(1) & "/" & SplitM(2)
+                    Midashi(i) = SplitM(1) & "/" & SplitM(2)
                 Case "m"
-                    AGrey(i) = SplitM(0).Substring(2, 2) & "/" & SplitM(1)
+                    Midashi(i) = SplitM(0).Substring(2, 2) & "/" & SplitM(1)
                 Case "y"
-                    AGrey(i) = SplitM(0)
+                    Midashi(i) = SplitM(0)
             End Select
         Next
 
@@ -283,59 +283,59 @@ Public Class グラフ
         D1 = Yoko * 2
         D2 = 455
         No1.Location = New Point(D1, D2)
-        No1.Text = AGrey(1)
+        No1.Text = Midashi(1)
 
         D1 = D1 + Yoko
         No2.Location = New Point(D1, D2)
-        No2.Text = AGrey(2)
+        No2.Text = Midashi(2)
 
         D1 = D1 + Yoko
         No3.Location = New Point(D1, D2)
-        No3.Text = AGrey(3)
+        No3.Text = Midashi(3)
 
         D1 = D1 + Yoko
         No4.Location = New Point(D1, D2)
-        No4.Text = AGrey(4)
+        No4.Text = Midashi(4)
 
         D1 = D1 + Yoko
         No5.Location = New Point(D1, D2)
-        No5.Text = AGrey(5)
+        No5.Text = Midashi(5)
 
         D1 = D1 + Yoko
         No6.Location = New Point(D1, D2)
-        No6.Text = AGrey(6)
+        No6.Text = Midashi(6)
 
         D1 = D1 + Yoko
         No7.Location = New Point(D1, D2)
-        No7.Text = AGrey(7)
+        No7.Text = Midashi(7)
 
         D1 = D1 + Yoko
         No8.Location = New Point(D1, D2)
-        No8.Text = AGrey(8)
+        No8.Text = Midashi(8)
 
         D1 = D1 + Yoko
         No9.Location = New Point(D1, D2)
-        No9.Text = AGrey(9)
+        No9.Text = Midashi(9)
 
         D1 = D1 + Yoko
         No10.Location = New Point(D1, D2)
-        No10.Text = AGrey(10)
+        No10.Text = Midashi(10)
 
         D1 = D1 + Yoko
         No11.Location = New Point(D1, D2)
-        No11.Text = AGrey(11)
+        No11.Text = Midashi(11)
 
         D1 = D1 + Yoko
         No12.Location = New Point(D1, D2)
-        No12.Text = AGrey(12)
+        No12.Text = Midashi(12)
 
         D1 = D1 + Yoko
         No13.Location = New Point(D1, D2)
-        No13.Text = AGrey(13)
+        No13.Text = Midashi(13)
 
         D1 = D1 + Yoko
         No14.Location = New Point(D1, D2)
-        No14.Text = AGrey(14)
+        No14.Text = Midashi(14)
 
         '----------------------------------------------DGV
         HDT = New DataTable("Tbl201")

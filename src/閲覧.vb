@@ -389,8 +389,8 @@ Public Class 閲覧
             ' transfer-in plus the cash spent. For example 10,000 on hand, 3,000 transferred in
             ' and 1,200 cash spent gives 8,200 for the next column.
             SumG_Ctr(JJ, j) = SumG_Ctr(Sum_IG, j) - SumG_Ctr(6, j) + SumG_Ctr(7, j)
-            ' Keeps j + 1 within the YokoHyoji (14) slots of the row.
-            If j < 14 Then
+            ' Keeps j + 1 within the YokoHyoji slots of the row.
+            If j < YokoHyoji Then
                 SumG_Ctr(Sum_IG, (j + 1)) = SumG_Ctr(JJ, j)
             End If
         Next
@@ -723,7 +723,7 @@ Public Class 閲覧
                 End If
                 BWwCtl = WwCtl
                 w1b = w1 : w2b = w2 : w3b = w3
-                Kin = CStr(MdbReader.Item("gakuの合計"))
+                Kin = MdbReader.Item("gakuの合計")
                 WD = MdbReader.Item("day")
                 ' Turns a day stored as yyyy年m月d日 into yyyy/mm/dd so that it compares with Hdr.
                 WD = WD.Replace("年", "/")

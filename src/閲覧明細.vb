@@ -165,7 +165,7 @@ Public Class 閲覧明細
                 day1 = CDate(strs(1) + " 00:00:00")
                 w1 = DateAdd(DateInterval.Day, +1, day1)
                 ' This drops the time part that the date-to-text conversion adds.
-                strs = CStr(w1).Split(" ") : day1 = strs(0)
+                strs = w1.Split(" ") : day1 = strs(0)
                 w1 = " day>'" + day2 + "' and day<'" + day1 + "' "
             Case Else
                 w1 = " day = '" + Meisai_date.Replace("'", "''") + "'"
