@@ -87,8 +87,6 @@ Public Class 予算実績対比
         Me.title.ForeColor = 開始.Title.ForeColor
         Me.title.Font = 開始.Title.Font
 
-        Me.title.ForeColor = 開始.Title.ForeColor
-
         Call Open_Mdb()
 
         Call Reg_Get()
@@ -101,7 +99,7 @@ Public Class 予算実績対比
         Dim k, l As Long
         Dim w0 As Date
         Dim d0 As String
-        Dim ds0 As String
+        Dim Ds0 As String
 
         DataGrid1.RowHeaderWidth = 20 'DataGridの左幅サイズ変更
 
@@ -362,8 +360,7 @@ Public Class 予算実績対比
     End Sub
 
     Private Sub Color_Set()
-        Dim k = IJJ_Str
-        For i = 1 To k
+        For i = 1 To IJJ_Str
             ' JJ_Str holds the 1-based row count at each 予算 row, so JJ_Str - 1 + 2 is the
             ' zero-based index of that category's 差 row. E.g. the second category's budget is row
             ' 4, and its 差 row is index 5.

@@ -43,7 +43,7 @@ Public Class 予算設定
     Dim DGV201Cmd As DataColumn     ' 月計予算
     Dim DGV201Cday As DataColumn    ' 日割予算
     Dim DGV201Cjnen As DataColumn   ' 前年実績
-    Dim DGV201Cjmon As DataColumn   ' 前々月実績
+    Dim DGV201Cjmon As DataColumn   ' 前月実績
     Dim DGV201Cjday As DataColumn   ' 日平均実績
     Dim WwCtl As String, BWwCtl As String
     Dim Wg(14) As String
@@ -114,7 +114,6 @@ Public Class 予算設定
 
         Me.title.ForeColor = 開始.Title.ForeColor
         Me.title.Font = 開始.Title.Font
-        Me.title.ForeColor = 開始.Title.ForeColor
         Me.Label1.ForeColor = 開始.Title.ForeColor
         Me.Label2.ForeColor = 開始.Title.ForeColor
         Me.Label3.ForeColor = 開始.Title.ForeColor
@@ -214,7 +213,7 @@ Public Class 予算設定
                     ' floored, then rounded to 100.
                     w10 = CInt(Int(w10 / Rekijitsu))
                     w10 = CInt(Int((w10 + 50) * 0.01) * 100)
-                    w9 = Format(w10, "##,###,###")  ' 月計金額
+                    w9 = Format(w10, "##,###,###")  ' 日平均
                     w9 = w9.PadLeft(11, CChar(" "))
                 End If
                 DGV201T.Rows.Add(w0, w1, w2, w3, w4, w5, w6, w7, w8, w9)
@@ -392,52 +391,38 @@ Public Class 予算設定
         ReDim GakuD(Ikbn)              ' 予算
         ' Year budgets are stored with day set to the four-digit year alone. If several rows
         ' match, the last one read is kept.
-        For ii = 1 To Ikbn
+        For II = 1 To Ikbn
             MdbCmd.Parameters.Clear()
             MdbCmd.Parameters.AddWithValue("@day", YosanYm.Substring(0, 4))
-            If Chu(ii) = "" And Shou(ii) = "" Then  '大項目
+            If Chu(II) = "" And Shou(II) = "" Then  '大項目
                 w = " and himokudai=? and himokuchu=''"
-                MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
+                MdbCmd.Parameters.AddWithValue("@dai", Dai(II))
             Else
-                If Shou(ii) = "" Then
-                    w = " and himokusho=? and himokuchu=? and himokudai=?"
-                    MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
-                    MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
-                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
-                Else
-                    w = " and himokusho=? and himokuchu=? and himokudai=?"
-                    MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
-                    MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
-                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
-                End If
+                w = " and himokusho=? and himokuchu=? and himokudai=?"
+                MdbCmd.Parameters.AddWithValue("@sho", Shou(II))
+                MdbCmd.Parameters.AddWithValue("@chu", Chu(II))
+                MdbCmd.Parameters.AddWithValue("@dai", Dai(II))
             End If
             MdbCmd.CommandText = ("SELECT gaku FROM Yosan where day=?" & w)
             MdbReader = MdbCmd.ExecuteReader()
             While MdbReader.Read()
                 w = CStr(MdbReader("gaku"))
-                GakuY(ii) = w
+                GakuY(II) = w
             End While
             MdbReader.Close()
         Next
-        For ii = 1 To Ikbn
+        For II = 1 To Ikbn
             MdbCmd.Parameters.Clear()
             ' The % matches any rest, so both the yyyy/mm row and the yyyy/mm/00 row are read.
             MdbCmd.Parameters.AddWithValue("@day", YosanYm & "%")
-            If Chu(ii) = "" And Shou(ii) = "" Then  '大項目
+            If Chu(II) = "" And Shou(II) = "" Then  '大項目
                 w = " and himokudai=? and himokuchu=''"
-                MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
+                MdbCmd.Parameters.AddWithValue("@dai", Dai(II))
             Else
-                If Shou(ii) = "" Then
-                    w = " and himokusho=? and himokuchu=? and himokudai=?"
-                    MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
-                    MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
-                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
-                Else
-                    w = " and himokusho=? and himokuchu=? and himokudai=?"
-                    MdbCmd.Parameters.AddWithValue("@sho", Shou(ii))
-                    MdbCmd.Parameters.AddWithValue("@chu", Chu(ii))
-                    MdbCmd.Parameters.AddWithValue("@dai", Dai(ii))
-                End If
+                w = " and himokusho=? and himokuchu=? and himokudai=?"
+                MdbCmd.Parameters.AddWithValue("@sho", Shou(II))
+                MdbCmd.Parameters.AddWithValue("@chu", Chu(II))
+                MdbCmd.Parameters.AddWithValue("@dai", Dai(II))
             End If
             MdbCmd.CommandText = ("SELECT day,gaku FROM Yosan where day like ?" & w)
             MdbReader = MdbCmd.ExecuteReader()
@@ -448,9 +433,9 @@ Public Class 予算設定
                 ' Two slashes mark the yyyy/mm/00 row, which fills the daily column; the yyyy/mm
                 ' row fills GakuM.
                 If UBound(Wq) = 2 Then
-                    GakuD(ii) = w
+                    GakuD(II) = w
                 Else
-                    GakuM(ii) = w
+                    GakuM(II) = w
                 End If
             End While
             MdbReader.Close()
@@ -460,7 +445,7 @@ Public Class 予算設定
 
     Private Sub MenuItem9_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Sw_Active_map = False
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
         Close_Mdb() '' 20111011 追加
 
         Reg_Put()
@@ -530,7 +515,7 @@ Public Class 予算設定
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
 
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
         Me.Enabled = False
         Me.Visible = False
 
@@ -541,7 +526,7 @@ Public Class 予算設定
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
 
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
         Reg_Put()
         MdbCon.Close()
         Owari_Owari()
@@ -551,7 +536,7 @@ Public Class 予算設定
     Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Sw_Active_map = False
 
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
 
         Try
             Me.Enabled = False
@@ -565,17 +550,16 @@ Public Class 予算設定
     Private Sub Last_Check()
         rcd = 1
         If SwYosanKicho = True Then
-            ' MsgBox returns 6 for Yes and 2 for Cancel. Cancel, or a save that fails, keeps the
-            ' edited flag, and callers stay on this screen.
+            ' Cancel, or a save that fails, keeps the edited flag, and callers stay on this screen.
             rcd = CInt(MsgBox("記入した予算を記録しますか?", MsgBoxStyle.YesNoCancel))
-            If rcd = 6 Then Update_Yosan()
-            If rcd <> 2 Then SwYosanKicho = False
+            If rcd = MsgBoxResult.Yes Then Update_Yosan()
+            If rcd <> MsgBoxResult.Cancel Then SwYosanKicho = False
 
         End If
     End Sub
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         Sw_Active_map = False
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
         Me.Visible = False
         Me.Enabled = False
         Map_yosan_Taihi_Start()
@@ -666,7 +650,7 @@ Public Class 予算設定
                         Rc = 99
                         ' A failed save keeps the edited flag and answers as Cancel does, so callers stay.
                         MsgBox("予算の記録エラー ===" & w1 & " " & w2 & " " & ex.Message)
-                        SwYosanKicho = True : rcd = 2
+                        SwYosanKicho = True : rcd = MsgBoxResult.Cancel
                     End Try
                 End If
             Next
@@ -797,7 +781,7 @@ Public Class 予算設定
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
-        Last_Check() : If rcd = 2 Then Return
+        Last_Check() : If rcd = MsgBoxResult.Cancel Then Return
         Reg_Put()
         Me.Enabled = False
         Me.Visible = False

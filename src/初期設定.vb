@@ -112,7 +112,7 @@ Public Class 初期設定
                     row = MdbCmd.ExecuteNonQuery
 
                     ' JJ counts the inserts that fail or affect a row count other than one.
-                    If row <> 1 Then
+                    If row <> RcdOK Then
                         JJ = JJ + 1
                     End If
 
