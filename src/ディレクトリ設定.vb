@@ -317,7 +317,6 @@ Finish:
             System.IO.Directory.CreateDirectory(ToDir)
 
             For j = 1 To 3
-                tdir = SubDir(j - 1)
                 tdir = ToDir + SubDir(j - 1)
 
                 If System.IO.Directory.Exists(tdir) = False Then

@@ -303,7 +303,7 @@ Public Class 入力費目紐付
         Himoku_Ichiran()
     End Sub
     Private Function Kirikae_Check() As Boolean
-        If SwMod AndAlso SwMod Then
+        If SwMod Then
             If MsgBox("登録しないで切り替えますか", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                 Return False
             Else
@@ -421,10 +421,10 @@ Public Class 入力費目紐付
         ' full list, dropping any filter. A left-click, or Cancel, copies the row into the input
         ' boxes instead.
         If e.Button = Windows.Forms.MouseButtons.Right AndAlso _
-           MsgBox("" & CStr(DataGrid2.Item(hitRow, 0)) & " を削除して良いですか？", _
+           MsgBox(CStr(DataGrid2.Item(hitRow, 0)) & " を削除して良いですか？", _
                   MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             MdbCmd = New OleDb.OleDbCommand("delete from  " + Tbl_Himoku(WProno) + " where himoku ='" + _
-                      SqlEsc(DataGrid2.Item(hitRow, 0 + 0)) + "'", MdbCon)
+                      SqlEsc(DataGrid2.Item(hitRow, 0)) + "'", MdbCon)
             DelCnt = MdbCmd.ExecuteNonQuery()
             Himoku_Ichiran()
             Exit Sub

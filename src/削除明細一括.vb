@@ -149,22 +149,22 @@ Public Class 削除明細一括
 
         MdbReader = MdbCmd.ExecuteReader()  'SELECT文の実行  及び　データリーダの取得
         IskH = 0
-        Dim Wkana, Whimoku, Wromaji, Wbeki As String
-        Wkana = "品目" : Whimoku = "費目　小" : Wromaji = "費目　中" : Wbeki = "費目　大"
-        Wjyouken = Wkana & "　（" & Whimoku & "）（" & Wromaji & "）（" & Wbeki & "）"
+        Dim WHin, WShou, WChu, WDai As String
+        WHin = "品目" : WShou = "費目　小" : WChu = "費目　中" : WDai = "費目　大"
+        Wjyouken = WHin & "　（" & WShou & "）（" & WChu & "）（" & WDai & "）"
         ListBox1.Items.Add(Wjyouken)        '一覧表示
         Dim cnt As Integer
         cnt = 0
         Do While MdbReader.Read()                    'データの取得
-            Wkana = MdbReader("himoku")            '項目名指定で値の取得
-            Whimoku = MdbReader("himokuShou")      '項目名指定で値の取得
-            Wromaji = MdbReader("himokuChu")       '項目名指定で値の取得
-            Wbeki = MdbReader("himokuDai")         '項目名指定で値の取得
+            WHin = MdbReader("himoku")            '項目名指定で値の取得
+            WShou = MdbReader("himokuShou")      '項目名指定で値の取得
+            WChu = MdbReader("himokuChu")       '項目名指定で値の取得
+            WDai = MdbReader("himokuDai")         '項目名指定で値の取得
             ' Same 1-based numbering as IskR, so StrHimoku(n) matches list row n.
             IskH = IskH + 1
             ReDim Preserve StrHimoku(IskH)
-            StrHimoku(IskH) = Wkana
-            Wjyouken = Wkana & "　（" & Whimoku & "）（" & Wromaji & "）（" & Wbeki & "）"
+            StrHimoku(IskH) = WHin
+            Wjyouken = WHin & "　（" & WShou & "）（" & WChu & "）（" & WDai & "）"
             ListBox1.Items.Add(Wjyouken)            '一覧表示
             cnt = cnt + 1
         Loop

@@ -1,8 +1,8 @@
 Imports System.IO
 Imports System.Data.OleDb
 Public Class 添付ファイル
-    Dim Dir As String , Dev As String, SHiryoNm As String , FullPath As String
-    Dim a As String , b As String , ww As String
+    Dim Dir As String, Dev As String, SHiryoNm As String, FullPath As String
+    Dim a As String, b As String, ww As String
     Dim wq() As String
     Dim SwNameOk As Boolean
 
@@ -19,7 +19,7 @@ Public Class 添付ファイル
         If TextBox2.Text = "" Then Exit Sub     ' ファイル未選択
         b = TextBox2.Text
         wq = b.Split("\"c, "/"c)
-        b = wq(UBound(wq) )
+        b = wq(UBound(wq))
         SHiryoNm = b           ' 資料名取出し
 
         DataF = Cur_Day.Replace("/", "")
@@ -80,7 +80,7 @@ Public Class 添付ファイル
     End Sub
 
     Private Sub New_Name()
-        Dim a As String , w() as String
+        Dim a As String, w() As String
         ' w(0) is the text before the first dot, and the extension is taken after the last dot. So
         ' "a.b.pdf" suggests "a", and a new name "x" becomes "x.pdf".
         w = SHiryoNm.Split(".")
@@ -94,7 +94,7 @@ Public Class 添付ファイル
             Exit Sub
         End If
 
-        a = a.Replace("\","")      '通常の名前にすると日付が付かなくなる
+        a = a.Replace("\", "")      '通常の名前にすると日付が付かなくなる
 
         If UBound(w) > 0 Then
             SHiryoNm = a + "." + w(UBound(w))

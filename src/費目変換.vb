@@ -331,8 +331,7 @@ Public Class 費目変換
                               ",himokusho=?" & _
                               ",himokuchu=?" & _
                               ",himokudai=?"
-            MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Kiroku(WProno) & " set " & iw & cw &
-                            "", MdbCon)
+            MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Kiroku(WProno) & " set " & iw & cw, MdbCon)
             ' OleDb binds parameters by position. The four target values fill the SET placeholders
             ' first, then the four source values and the type fill WHERE, so this order must match
             ' the SQL text. Nothing is sent as an empty string.
@@ -351,7 +350,7 @@ Public Class 費目変換
                 ' source 品目 is repointed.
                 cw = " where himoku=?"
                 iw = " himoku=?"
-                MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Henkan(WProno) & " set " & iw & cw & "", MdbCon)
+                MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Henkan(WProno) & " set " & iw & cw, MdbCon)
                 For Each pv As String In {THin, FHin(i)}
                     MdbCmd.Parameters.AddWithValue("?", If(pv, ""))
                 Next
@@ -365,7 +364,7 @@ Public Class 費目変換
                                   ",himokuShou=?" & _
                                   ",himokuChu=?" & _
                                   ",himokuDai=?"
-                MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Himoku(WProno) & " set " & iw & cw & "", MdbCon)
+                MdbCmd = New OleDb.OleDbCommand("update " & Tbl_Himoku(WProno) & " set " & iw & cw, MdbCon)
                 For Each pv As String In {THin, TSho, TChu, TDai, FHin(i), FSho(i), FChu(i), FDai(i)}
                     MdbCmd.Parameters.AddWithValue("?", If(pv, ""))
                 Next

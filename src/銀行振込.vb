@@ -69,11 +69,9 @@ Public Class 銀行振込
             j += 1
 
             ' CStr throws on a DBNull field, so himoku, kingaku and ginkou must be non-null.
-            Dim himoku As String = CStr(MdbReader("himoku"))
-
             ' Values fill the first three columns in order; the other three stay empty. Amounts
             ' are held as text.
-            Me.DGV10T.Rows.Add(New Object() {himoku, CStr(MdbReader("kingaku")), CStr(MdbReader("ginkou"))})
+            Me.DGV10T.Rows.Add(New Object() {CStr(MdbReader("himoku")), CStr(MdbReader("kingaku")), CStr(MdbReader("ginkou"))})
 
         End While
 
