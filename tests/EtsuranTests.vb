@@ -75,8 +75,8 @@ Public Class EtsuranTests
         Return Nothing
     End Function
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal handler As String, ByVal e As EventArgs)
-        Ui.Raise(c, handler, e)
+    Private Shared Sub Raise(ByVal c As Control, ByVal onName As String, ByVal e As EventArgs)
+        Ui.Raise(c, onName, e)
         Ui.Pump()
     End Sub
 

@@ -312,7 +312,7 @@ Public Class KichoTests
 
     ''' <summary>日誌 from 開始 on a new user's data.</summary>
     Shared Function Diary() As 日誌
-        Dim dev As String = Ui.FreshData()
+        Ui.FreshData()
         Ui.Forms.開始.MenuItem6.PerformClick()
         Ui.Pump()
         Return Ui.Forms.日誌

@@ -20,7 +20,7 @@ Public Class FirstUseTests
     <Fact>
     Sub FirstUseAfterAResetStartsWithTheTemplateDatabase()
         Ui.Run(Sub()
-                   If Directory.Exists("K2Kakeibo") Then Directory.Delete("K2Kakeibo", True) ' left by an older build
+                   If Directory.Exists("K2Kakeibo") Then Directory.Delete("K2Kakeibo", True)
                    Ui.FreshData()
                    Ui.Answer(MsgBoxResult.Yes)
                    Ui.Forms.開始.MenuItem25.PerformClick()
